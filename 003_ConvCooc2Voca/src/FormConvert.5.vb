@@ -1,0 +1,227 @@
+Imports System.Text.RegularExpressions
+
+Partial Public Class FormConvert
+    Inherits System.Windows.Forms.Form
+
+    '--------------------------------------------------------------------------
+    ''' <summary>
+    ''' These are late-bound Objects. root must come from the document being filled: vocaDOM for
+    ''' creategroups, linkDOM for createlinks. Appending nodes from another document throws.
+    ''' </summary>
+    Private root, node, frag, elem, attr As Object
+    '--------------------------------------------------------------------------
+
+
+
+    Private Sub creategroups(ByVal par As Integer)
+
+        ' Starts at 1 because initInstanz puts an empty placeholder group at index 0.
+        For j As Integer = 1 To groupAll.Count - 1
+            root.appendChild(vocaDOM.CreateTextNode(vbNewLine & vbTab))
+            node = vocaDOM.CreateElement("ns1:Gruppe")
+            attr = vocaDOM.CreateAttribute("Nr")
+            attr.Value = (groupAll(j).ID) : node.setAttributeNode(attr)
+            attr = vocaDOM.CreateAttribute("Tp")
+            attr.Value = groupAll(j).type : node.setAttributeNode(attr)
+            attr = vocaDOM.CreateAttribute("Nm")
+            attr.Value = groupAll(j).nam : node.setAttributeNode(attr)
+            attr = vocaDOM.CreateAttribute("Th")
+            attr.Value = groupAll(j).thm : node.setAttributeNode(attr)
+            attr = vocaDOM.CreateAttribute("Lk")
+            attr.Value = groupAll(j).link : node.setAttributeNode(attr)
+
+            ' count must not exceed 35. The member arrays hold indices 0 to 35, and slot 0 is
+            ' not used.
+            For k As Integer = 1 To groupAll(j).count
+                ' Members whose part of speech begins with "XXX" are not written. A Nothing
+                ' partofspeech throws here.
+                If Not groupAll(j).partofspeech(k).StartsWith("XXX") Then
+
+                    frag = vocaDOM.CreateDocumentFragment()
+                    ' Whitespace text nodes indent the output. Groups sit one tab deep and
+                    ' members two tabs deep.
+                    frag.appendChild(vocaDOM.CreateTextNode(vbNewLine & vbTab & vbTab))
+                    elem = vocaDOM.CreateElement("ns1:GrpMem")
+                    ' The member text is the part of speech directly followed by the index,
+                    ' with no separator.
+                    elem.appendChild(vocaDOM.CreateTextNode(groupAll(j).partofspeech(k) & groupAll(j).index(k)))
+                    frag.appendChild(elem)
+                    node.appendChild(frag)
+                End If
+
+            Next
+            node.appendChild(vocaDOM.CreateTextNode(vbNewLine & vbTab))
+            root.appendChild(node)
+        Next
+        root.appendChild(vocaDOM.CreateTextNode(vbNewLine))
+
+
+        Exit Sub
+        '--------------------------------------------------------------------------------------------------------------------------------------------------
+    End Sub
+
+    ''' <summary>
+    ''' counter is an array, so adding increment to counter(1) on each link is visible to the
+    ''' caller.
+    ''' </summary>
+    Private Sub createlinks(ByVal counter As Integer(), ByVal increment As Integer)
+
+        '--------------------------------------------------------------------------------------------------------------------------------------------------
+        Dim wert(9), afb(12) As String
+        Dim i, index As Integer
+        index = 0
+
+        For i = 1 To 12
+            afb(i) = ""
+        Next
+
+
+        ' wcnt(10) gives how many wordCoo entries to write. wordCoo must hold that many after
+        ' its index-0 placeholder.
+        For i = 1 To wcnt(10)
+            index = index + 1 : counter(1) = counter(1) + increment
+
+
+            wert(1) = wordCoo(i).textword
+            wert(2) = wordCoo(i).textrefl
+            wert(3) = wordCoo(i).textkon
+            wert(4) = wordCoo(i).textsyn
+            wert(5) = wordCoo(i).textlev
+            wert(6) = wordCoo(i).textthm
+            wert(7) = wordCoo(i).textgrp
+            wert(8) = wordCoo(i).textcdeu
+            wert(9) = wordCoo(i).textceng
+            ' setLang must be between 0 and 12, or this index throws.
+            afb(setLang) = ""
+
+            root.appendChild(linkDOM.CreateTextNode(vbNewLine & vbTab))
+            node = linkDOM.CreateElement("ns1:Kookkurrenz")
+            node.appendChild(linkDOM.CreateTextNode(index.ToString))
+
+            attr = linkDOM.CreateAttribute("Nr") : attr.Value = i.ToString
+            node.setAttributeNode(attr)
+
+            attr = linkDOM.CreateAttribute("PoS") : attr.Value = wert(4).Substring(0, 3)
+            node.setAttributeNode(attr)
+
+
+            ' Num is the five characters after the part-of-speech code, so textsyn must be at
+            ' least 8 characters long or Substring throws. For example, "ABC12345" gives PoS
+            ' "ABC" and Num "12345".
+            attr = linkDOM.CreateAttribute("Num") : attr.Value = wert(4).Substring(3, 5)
+            node.setAttributeNode(attr)
+
+
+            root.appendChild(node)
+        Next
+        root.appendChild(linkDOM.CreateTextNode(vbNewLine))
+
+        Exit Sub
+    End Sub
+
+    '   initierung
+    '   -------------------------------------
+    Private Sub initInstanz()
+
+        ' Each list gets its own new empty entry at index 0, so all readers start at 1. The
+        ' lists must already exist before this is called.
+        Dim p1 As New wordtype
+
+        wordPro.Add(p1) : p1 = Nothing
+        p1 = New wordtype
+        wordNom.Add(p1) : p1 = Nothing
+        p1 = New wordtype
+        wordVer.Add(p1) : p1 = Nothing
+        p1 = New wordtype
+        wordAdv.Add(p1) : p1 = Nothing
+        p1 = New wordtype
+        wordAdj.Add(p1) : p1 = Nothing
+        p1 = New wordtype
+        wordPre.Add(p1) : p1 = Nothing
+        p1 = New wordtype
+        wordPar.Add(p1) : p1 = Nothing
+        p1 = New wordtype
+        wordJun.Add(p1) : p1 = Nothing
+        p1 = New wordtype
+        wordExp.Add(p1) : p1 = Nothing
+        p1 = New wordtype
+        wordCoo.Add(p1) : p1 = Nothing
+
+        Dim p5 As New grouptype
+        groupAll.Add(p5) : p5 = Nothing
+
+
+    End Sub
+
+
+End Class
+
+Class wordtype
+    Implements IComparable
+
+    Public textword As String
+    Public textrefl As String
+    Public textkon As String
+    Public textsyn As String
+    Public textlev As String       ' level:grade
+    Public textthm As String       ' thema
+    Public textgrp As String       ' group:class
+    Public textcdeu As String
+    Public textceng As String
+
+
+    Public Function CompareTo(ByVal obj As Object) As Integer Implements IComparable.CompareTo
+        Dim ob1 As wordtype = DirectCast(obj, wordtype)
+        ' Culture-sensitive comparison, in which Nothing sorts before any string.
+        Return String.Compare(Me.textword, ob1.textword)
+    End Function
+
+    'compare text-strings
+    Public Shared Function sortYearAscending() As System.Collections.IComparer
+
+        Return CType(New WordListElementSortingHelper, System.Collections.IComparer)
+
+    End Function
+
+    ' It uses a comparer to perform (language-sensitive) string comparison operations.
+    Private Class WordListElementSortingHelper
+        Implements System.Collections.IComparer
+        ''' <summary>
+        ''' Sorts by textword in the current culture. Strings that tie in the culture are then
+        ''' ordered by an ordinal comparison, so the sort order is deterministic.
+        ''' </summary>
+        Public Function Compare(ByVal a As Object, ByVal b As Object) As Integer Implements System.Collections.IComparer.Compare
+
+            ' Convert the parameters to wordtype objects
+            Dim lhs As wordtype = CType(a, wordtype)
+            Dim rhs As wordtype = CType(b, wordtype)
+
+            ' Perform a culture-sensitive comparison using the current culture.
+            Dim Result As Integer = System.StringComparer.CurrentCulture.Compare(lhs.textword, rhs.textword)
+
+            ' Determine if a culture-sensitive comparison resulted in a tie
+            If Result = 0 Then
+                ' Use an ordinal comparison to break the tie.
+                Result = System.StringComparer.Ordinal.Compare(lhs.textword, rhs.textword)
+            End If
+
+            Return Result
+        End Function
+    End Class
+End Class
+
+Public Class grouptype
+
+    ''' <summary>
+    ''' This field is declared before the arrays, so its value is set when they are sized, which
+    ''' gives 36 slots each.
+    ''' </summary>
+    Private groupMax As Integer = 35
+
+    '     <ID></ID>
+    Public ID, thm, nam, type, link As String
+    Public count As Integer
+    '   <GrpMem>partofspeech + index</GrpMem>
+    Public partofspeech(groupMax), index(groupMax) As String
+
+End Class
