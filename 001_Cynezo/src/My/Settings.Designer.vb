@@ -42,6 +42,78 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("VocaStandard.xml")>  _
+        Public ReadOnly Property VocabularyFile() As String
+            Get
+                Return CType(Me("VocabularyFile"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("VocaAddition.xml")>  _
+        Public ReadOnly Property VocabularyFile2() As String
+            Get
+                Return CType(Me("VocabularyFile2"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("VocaAddition2.xml")>  _
+        Public ReadOnly Property VocabularyFile3() As String
+            Get
+                Return CType(Me("VocabularyFile3"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("VocaAddition3.xml")>  _
+        Public ReadOnly Property VocabularyFile4() As String
+            Get
+                Return CType(Me("VocabularyFile4"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("VocaCooccurrence.xml")>  _
+        Public ReadOnly Property VocabularyFile5() As String
+            Get
+                Return CType(Me("VocabularyFile5"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("VocaExtra.xml")>  _
+        Public ReadOnly Property VocabularyExt() As String
+            Get
+                Return CType(Me("VocabularyExt"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("VocaCoocLink.xml")>  _
+        Public ReadOnly Property VocaLinkingFile() As String
+            Get
+                Return CType(Me("VocaLinkingFile"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Flags")>  _
+        Public ReadOnly Property DirFlagIcons() As String
+            Get
+                Return CType(Me("DirFlagIcons"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
