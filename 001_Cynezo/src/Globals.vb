@@ -52,15 +52,16 @@ Module Globals
         Interpunctuation
     End Enum
 
-    ' Files, from the application settings
-    Public pubVocabularyFile As String = My.Settings.VocabularyFile
-    Public pubVocabularyFile2 As String = My.Settings.VocabularyFile2
-    Public pubVocabularyFile3 As String = My.Settings.VocabularyFile3
-    Public pubVocabularyFile4 As String = My.Settings.VocabularyFile4
-    Public pubVocabularyFile5 As String = My.Settings.VocabularyFile5
-    Public pubVocabularyExt As String = My.Settings.VocabularyExt
-    Public pubVocaLinkingFile As String = My.Settings.VocaLinkingFile
-    Public pubDirFlagIcons As String = Application.StartupPath & "\" & My.Settings.DirFlagIcons
+    ' Files, from the application settings; a relative name is taken beside the program.
+    Private programDir As String = AppDomain.CurrentDomain.BaseDirectory
+    Public pubVocabularyFile As String = IO.Path.Combine(programDir, My.Settings.VocabularyFile)
+    Public pubVocabularyFile2 As String = IO.Path.Combine(programDir, My.Settings.VocabularyFile2)
+    Public pubVocabularyFile3 As String = IO.Path.Combine(programDir, My.Settings.VocabularyFile3)
+    Public pubVocabularyFile4 As String = IO.Path.Combine(programDir, My.Settings.VocabularyFile4)
+    Public pubVocabularyFile5 As String = IO.Path.Combine(programDir, My.Settings.VocabularyFile5)
+    Public pubVocabularyExt As String = IO.Path.Combine(programDir, My.Settings.VocabularyExt)
+    Public pubVocaLinkingFile As String = IO.Path.Combine(programDir, My.Settings.VocaLinkingFile)
+    Public pubDirFlagIcons As String = IO.Path.Combine(programDir, My.Settings.DirFlagIcons)
 
     Public pubFromLanguage As Integer
 

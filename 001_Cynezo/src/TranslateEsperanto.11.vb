@@ -2110,7 +2110,7 @@ Partial Module TranslateEsperanto
         pubSizeBasNomen = countVocBasNomen
         pubSizeBasVerb = countVocBasVerb
         pubSizeBasAdjective = countVocBasAdjective
-        pubSizeBasVerb = countVocBasVerb
+        pubSizeBasAdverb = countVocBasAdverb
         pubSizeBasPreposition = countVocBasPreposition
         pubSizeBasParticle = countVocBasParticle
         pubSizeBasJunction = countVocBasJunction
