@@ -47,19 +47,19 @@ Partial Public Class FormConvert
         ' only the language being converted shows a non-zero figure below.
         gcnte(setLang) = wcnt(0)
 
-        ' Topics 1 to 7 form area A, 8 to 15 area B, 16 to 19 area C and 20 to 25 area D. For
+        ' Topics 1 to 7 form area A, 8 to 15 area B, 16 to 19 area C and 20 to 26 area D. For
         ' example, tcnt(16..19) = 10, 20, 30, 40 gives tcnte(3, 1) = 100. Moving a topic between
         ' areas means changing both the entry and the group sums.
         tcnte(1, 1) = tcnt(1) + tcnt(2) + tcnt(3) + tcnt(4) + tcnt(5) + tcnt(6) + tcnt(7)
         tcnte(2, 1) = tcnt(8) + tcnt(9) + tcnt(10) + tcnt(11) + tcnt(12) + tcnt(13) + tcnt(14) + tcnt(15)
         tcnte(3, 1) = tcnt(16) + tcnt(17) + tcnt(18) + tcnt(19)
-        tcnte(4, 1) = tcnt(20) + tcnt(21) + tcnt(22) + tcnt(23) + tcnt(24) + tcnt(25)
+        tcnte(4, 1) = tcnt(20) + tcnt(21) + tcnt(22) + tcnt(23) + tcnt(24) + tcnt(25) + tcnt(26)
 
         ' Group totals per area use the same topic ranges as the entry totals above.
         tcnte(1, 2) = gcnt(1) + gcnt(2) + gcnt(3) + gcnt(4) + gcnt(5) + gcnt(6) + gcnt(7)
         tcnte(2, 2) = gcnt(8) + gcnt(9) + gcnt(10) + gcnt(11) + gcnt(12) + gcnt(13) + gcnt(14) + gcnt(15)
         tcnte(3, 2) = gcnt(16) + gcnt(17) + gcnt(18) + gcnt(19)
-        tcnte(4, 2) = gcnt(20) + gcnt(21) + gcnt(22) + gcnt(23) + gcnt(24) + gcnt(25)
+        tcnte(4, 2) = gcnt(20) + gcnt(21) + gcnt(22) + gcnt(23) + gcnt(24) + gcnt(25) + gcnt(26)
 
         ' Every comment text starts and ends with a space. The text then never ends in "-", which
         ' XML forbids directly before the closing "-->".

@@ -109,6 +109,7 @@ Partial Public Class FormConvert
         dataDOM = linkDOM.CreateXmlDeclaration("1.0", "UTF-16", "yes")
         linkDOM.AppendChild(dataDOM)
         dataDOM = linkDOM.CreateComment("Link of words an cooccurrence expressions")
+        linkDOM.AppendChild(dataDOM)
 
         root = linkDOM.CreateElement("Esperanto")
         attr = linkDOM.CreateAttribute("xmlns:ns1")

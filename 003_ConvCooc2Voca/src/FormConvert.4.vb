@@ -37,16 +37,16 @@ Partial Public Class FormConvert
 		m(setLang) = wcnt(0)
 
 		' Sums each topic area over its numbered topics: A is 1-7, B is 8-15, C is 16-19, D is
-		' 20-25. Column 1 holds entry counts and column 2 holds group counts. If topic numbering
+		' 20-26. Column 1 holds entry counts and column 2 holds group counts. If topic numbering
 		' changes, these ranges and the topic lines below must change with it.
 		countTopic(1, 1) = tcnt(1) + tcnt(2) + tcnt(3) + tcnt(4) + tcnt(5) + tcnt(6) + tcnt(7)
 		countTopic(2, 1) = tcnt(8) + tcnt(9) + tcnt(10) + tcnt(11) + tcnt(12) + tcnt(13) + tcnt(14) + tcnt(15)
 		countTopic(3, 1) = tcnt(16) + tcnt(17) + tcnt(18) + tcnt(19)
-		countTopic(4, 1) = tcnt(20) + tcnt(21) + tcnt(22) + tcnt(23) + tcnt(24) + tcnt(25)
+		countTopic(4, 1) = tcnt(20) + tcnt(21) + tcnt(22) + tcnt(23) + tcnt(24) + tcnt(25) + tcnt(26)
 		countTopic(1, 2) = gcnt(1) + gcnt(2) + gcnt(3) + gcnt(4) + gcnt(5) + gcnt(6) + gcnt(7)
 		countTopic(2, 2) = gcnt(8) + gcnt(9) + gcnt(10) + gcnt(11) + gcnt(12) + gcnt(13) + gcnt(14) + gcnt(15)
 		countTopic(3, 2) = gcnt(16) + gcnt(17) + gcnt(18) + gcnt(19)
-		countTopic(4, 2) = gcnt(20) + gcnt(21) + gcnt(22) + gcnt(23) + gcnt(24) + gcnt(25)
+		countTopic(4, 2) = gcnt(20) + gcnt(21) + gcnt(22) + gcnt(23) + gcnt(24) + gcnt(25) + gcnt(26)
 
 		' Kopfeintrag: Generierung ermitteln -------------------
 		'

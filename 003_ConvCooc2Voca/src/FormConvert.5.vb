@@ -12,6 +12,62 @@ Partial Public Class FormConvert
     '--------------------------------------------------------------------------
 
 
+    ''' <summary>
+    ''' Appends one element per registered word, class by class in list order, as readVocabulary
+    ''' reads them: attributes by position (0 running number, 1 level, 2 theme, 3 group) and the
+    ''' 16 columns once each. The word goes into the column of setLang, Esp gets the placeholder of
+    ''' its class and the other languages "***". The running number steps by par from counter(k).
+    ''' </summary>
+    Private Sub createwords(ByVal counter() As Integer, ByVal par As Integer)
+
+        Dim lists() As List(Of wordtype) = {Nothing, wordPro, wordNom, wordVer, wordAdv, wordAdj, wordPre, wordPar, wordJun, wordExp, wordCoo}
+        Dim names() As String = {"", "Pronomen", "Nomen", "Verb", "Adverb", "Adjektiv", "Praeposition", "Partikel", "Junktion", "Ausdruck", "Kookkurrenz"}
+        Dim esp() As String = {"", "***", "**o", "**i", "***", "**a", "***", "***", "***", "***", "***"}
+        Dim prefix() As String = initmarkers(0)
+        Dim columns() As String = {"Ger", "Esp", "Eng", "Fra", "Spa", "Ita", "Por", "Dan", "Swe", "Gre", "Rus", "Pol", "Cro", "Syn", "Kon", "Any"}
+        ' Column of each combo entry de, en, ..., hr, xy.
+        Dim langcol() As Integer = {0, 2, 3, 4, 5, 6, 7, 8, 9, 10, 11, 12, 15}
+        Dim attrnames() As String = {"Nr", "Nv", "Th", "Gp"}
+        Dim texts(15) As String
+        Dim nr As Integer
+
+        For k As Integer = 1 To 10
+            nr = counter(k)
+            For i As Integer = 1 To wcnt(k)
+                nr = nr + par
+                Dim w As wordtype = lists(k)(i)
+                Dim values() As String = {nr.ToString, w.textlev, w.textthm, w.textgrp}
+
+                root.appendChild(vocaDOM.CreateTextNode(vbNewLine & vbTab))
+                node = vocaDOM.CreateElement("ns1:" & names(k))
+                For a As Integer = 0 To 3
+                    attr = vocaDOM.CreateAttribute(attrnames(a))
+                    attr.Value = values(a)
+                    node.setAttributeNode(attr)
+                Next
+
+                For c As Integer = 0 To 15
+                    texts(c) = "***"
+                Next
+                texts(1) = esp(k)
+                texts(13) = w.textsyn
+                texts(14) = w.textkon
+                texts(langcol(setLang)) = w.textrefl & w.textword
+
+                For c As Integer = 0 To 15
+                    frag = vocaDOM.CreateDocumentFragment()
+                    frag.appendChild(vocaDOM.CreateTextNode(vbNewLine & vbTab & vbTab))
+                    elem = vocaDOM.CreateElement("ns1:" & prefix(k) & columns(c))
+                    elem.appendChild(vocaDOM.CreateTextNode(texts(c)))
+                    frag.appendChild(elem)
+                    node.appendChild(frag)
+                Next
+                node.appendChild(vocaDOM.CreateTextNode(vbNewLine & vbTab))
+                root.appendChild(node)
+            Next
+        Next
+    End Sub
+
 
     Private Sub creategroups(ByVal par As Integer)
 

@@ -104,7 +104,7 @@ Partial Public Class FormConvert
             For i = 0 To 10
                 wcnt(i) = 0
             Next
-            For i = 0 To 6
+            For i = 0 To 7
                 ncnt(i) = 0
             Next
             For i = 0 To 26
