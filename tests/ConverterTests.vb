@@ -94,6 +94,29 @@ Public Class ConverterTests
     End Sub
 
     <Fact>
+    Public Sub List2Voca_OutputLoadsInCynezoAsAdditionalVocabulary()
+        StartCynezo()
+        Dim nouns As Integer = Cynezo.countVocNomen
+        Using form As New ConvList2Voca.FormConvert()
+            form.Show()
+            Dim folder As String = Start(form, form.ButtonStart, {"Pro#0", "Nom#" & nouns, "Ver#0", "Adv#0", "Adj#0", "Pre#0", "Par#0", "Jun#0", "Exp#0",
+                "Gp:F012#Farben#21*-", "Nom Farbe (A1) {21} <F012> [colour]", "Ver malen"})
+            Dim named As String = Cynezo.pubVocabularyFile2
+            Cynezo.pubVocabularyFile2 = Path.Combine(folder, "VocaAutoGen.xml")
+            Watch()
+            Dim read As Boolean = Cynezo.readVocabulary("addition")
+            Done()
+            Cynezo.pubVocabularyFile2 = named
+            Assert.True(read)
+            Assert.Empty(Titles)
+            Assert.Equal("Farbe **o A1 21", Cynezo.pubVocabularyNom(nouns + 1)._GerNomen & " " & Cynezo.pubVocabularyNom(nouns + 1)._EspNomen & " " & Cynezo.pubVocabularyNom(nouns + 1)._NivNomen & " " & Cynezo.pubVocabularyNom(nouns + 1)._ThmNomen)
+            Assert.Equal("malen", Cynezo.pubVocabularyVer(Cynezo.countVocVerb)._GerVerb)
+            Dim group As Cynezo.clsVocabularyGrp = Cynezo.pubVocabularyGrp(Cynezo.countVocGroup)
+            Assert.Equal("F012 Nom" & (nouns + 1).ToString("00000"), group._GrpNumber & " " & group._GrpMember(1))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub List2Voca_SortsOnlyWhenChecked()
         Using form As New ConvList2Voca.FormConvert()
             form.Show()
