@@ -370,9 +370,9 @@ Partial Module TranslateEsperanto
             If Not strLine.StartsWith("--------") Then
                 words = regex.Split(strLine)
 
-                ' Linear search over groups 1 to 2375; only the first group with a matching number
+                ' Linear search over the groups loaded; only the first group with a matching number
                 ' is updated, and lines with no matching group are ignored.
-                For grpIndex = 1 To 2375
+                For grpIndex = 1 To countVocGroup
                     If pubVocabularyGrp(grpIndex)._GrpNumber = words(0) Then
                         line = line + 1
                         pubVocabularyGrp(grpIndex)._GrpAllTheme = words(1)
@@ -408,6 +408,8 @@ Partial Module TranslateEsperanto
             End If
             strLine = sr.ReadLine()
         Loop
+        ' The number of sub-themes goes into (0, 0) as text, as initFlagInfo keeps its rows.
+        pubVocSubThemes(0, 0) = CStr(i)
 
         sr.Close()
         fs.Close()

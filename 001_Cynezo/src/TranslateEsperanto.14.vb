@@ -258,7 +258,7 @@ Partial Module TranslateEsperanto
         T0 = 0
         ' T0 estimates the rows already used on the current page. A chapter starts on a new page,
         ' so T0 resets to the heading cost.
-        For Iu = 1 To 142
+        For Iu = 1 To CInt(pubVocSubThemes(0, 0))
             If pubVocSubThemes(Iu, 1).StartsWith("-") Then
                 chap = True
                 T0 = intCols(fontSize)
@@ -282,7 +282,7 @@ Partial Module TranslateEsperanto
 
             ' All groups are scanned for every theme row, so tables appear in group index order
             ' within a section.
-            For Indx = 1 To 2875
+            For Indx = 1 To countVocGroup
                 ' _GrpMember(0) holds the member count. Each member is a three-letter type plus a
                 ' number, e.g. "Nom123" gives type "Nom" and Ik 123.
                 Dim Iw As Integer = CInt(pubVocabularyGrp(Indx)._GrpMember(0)) : Dim Iz As Integer = 0

@@ -401,9 +401,9 @@ Partial Module TranslateEsperanto
         LnsOfSub(2) = 0
         LnsOfSub(3) = 0
 
-        ' Each of the 142 subtheme rows produces a chapter or a section in all three files, even
+        ' Each subtheme row imported produces a chapter or a section in all three files, even
         ' where a file gets no table under it.
-        For thm = 1 To 142
+        For thm = 1 To CInt(pubVocSubThemes(0, 0))
 
             If pubVocSubThemes(thm, 1).StartsWith("-") Then
 
@@ -438,9 +438,8 @@ Partial Module TranslateEsperanto
 
             End If
 
-            ' All 2875 groups are scanned for every subtheme, so pubVocabularyGrp must be filled
-            ' from 1 to 2875.
-            For gr = 1 To 2875
+            ' All groups loaded are scanned for every subtheme.
+            For gr = 1 To countVocGroup
 
                 ' Element 0 of _GrpMember holds the member count; members sit at 1 to that count.
                 actLang = CInt(pubVocabularyGrp(gr)._GrpMember(0))
