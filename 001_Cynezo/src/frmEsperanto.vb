@@ -104,7 +104,7 @@ Public Class frmEsperanto
         Me.SaveFileDialog1.Filter = "*.tex|*.tex"
         If Me.SaveFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         ' Font size 0-2, title 1 German / 2 English, languages of the columns, minimum rows
-        Dim choice() As String = InputBox("Font size (0-2), title language (1|2), first column (1|2), second column (1-13), third column (1-13 or -1), minimum rows", "Export", "1 2 2 1 -1 1").Split(" "c)
+        Dim choice() As String = InputBox("Font size (0-2), title language (1|2)," & vbNewLine & "first column (1|2), second column (1-13)," & vbNewLine & "third column (1-13 or -1), minimum rows", "Export", "1 2 2 1 -1 1").Split(" "c)
         If choice.Length < 6 Then Exit Sub
         Dim book As ThemBook
         If sender Is Me.MenuExportParts Then
