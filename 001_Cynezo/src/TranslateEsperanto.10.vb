@@ -31,7 +31,7 @@ Partial Module TranslateEsperanto
             ' position within the sentence, not the index into the shared array.
             PrintLine(iFile, vbTab & "<Sentence No='" & iSent.ToString & "'>")
 
-            For i As Integer = 1 To pubDataGrammar._Sentence(iSent)._cumNumJunctions
+            For i As Integer = 1 To pubDataGrammar._Sentence(iSent)._numJunctions
                 Dim iNumber As Integer = i + pubDataGrammar._Sentence(iSent)._cumNumJunctions
                 PrintLine(iFile, vbTab & vbTab & "<Junktion No='" & i.ToString & "'>")
                 PrintLine(iFile, vbTab & vbTab & vbTab & "<JunText>" & pubDataGrammar._Junction(iNumber)._Text & "</JunText>")
@@ -39,7 +39,7 @@ Partial Module TranslateEsperanto
                 PrintLine(iFile, vbTab & vbTab & "</Junktion>")
             Next
 
-            For i As Integer = 1 To pubDataGrammar._Sentence(iSent)._cumNumParticles
+            For i As Integer = 1 To pubDataGrammar._Sentence(iSent)._numParticles
                 Dim iNumber As Integer = i + pubDataGrammar._Sentence(iSent)._cumNumParticles
                 PrintLine(iFile, vbTab & vbTab & "<Partikel No='" & i.ToString & "'>")
                 PrintLine(iFile, vbTab & vbTab & vbTab & "<ParText>" & pubDataGrammar._Particle(iNumber)._Text & "</ParText>")

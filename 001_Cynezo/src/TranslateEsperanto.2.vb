@@ -137,6 +137,7 @@ Partial Module TranslateEsperanto
             ' jump goes straight to the object pass with flag still False, so only that object is
             ' written there, and the pass then returns to the subjects label for the usual
             ' subject, predicate and object order.
+            n = 1 + pubDataGrammar._Sentence(k)._cumNumObjects
             If (pubDataGrammar._Object(n)._Type = "Relativpron" And CInt(Val(pubDataGrammar._Object(n)._Case)) > 1) Then
                 GoTo done
             End If

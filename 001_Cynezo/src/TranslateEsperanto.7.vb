@@ -111,6 +111,7 @@ Partial Module TranslateEsperanto
                 Case 0 : Parametre = "m"
                 Case 1 : Parametre = "f"
                 Case 2 : Parametre = "n"
+                Case 3 : Parametre = "0"
                 Case Else : Parametre = ""
             End Select
             pubActiveNode.Nodes(1).Text = TermText & ": " & Parametre
@@ -380,6 +381,7 @@ Partial Module TranslateEsperanto
                 Case 0 : Parametre = "m"
                 Case 1 : Parametre = "f"
                 Case 2 : Parametre = "n"
+                Case 3 : Parametre = "0"
                 Case Else : Parametre = ""
             End Select
             pubActiveNode.Nodes(2).Text = TermText & ": " & Parametre

@@ -297,7 +297,7 @@ Partial Module TranslateEsperanto
         'check categories sub, obj, praed
         With pubDataGrammar
             For S = 1 To .countSentence
-                For i = 1 To ._Sentence(S)._numSubjects
+                For i = ._Sentence(S)._cumNumSubjects + 1 To ._Sentence(S)._cumNumSubjects + ._Sentence(S)._numSubjects
                     ' scanWord must not be Nothing, because EndsWith and StartsWith are called on
                     ' it; an empty string simply matches nothing.
                     scanWord = ._Subject(i)._Nominativ
@@ -338,7 +338,7 @@ Partial Module TranslateEsperanto
                         numCro += checkSuffix(scanWord, pubCroAdj(k))
                     Next k
                 Next i
-                For i = 1 To ._Sentence(S)._numObjects
+                For i = ._Sentence(S)._cumNumObjects + 1 To ._Sentence(S)._cumNumObjects + ._Sentence(S)._numObjects
                     scanWord = ._Object(i)._Nominativ
                     For k = 1 To 20
                         numDeu += checkSuffix(scanWord, pubDeuNomen(k))
@@ -370,7 +370,7 @@ Partial Module TranslateEsperanto
                         numCro += checkSuffix(scanWord, pubCroAdj(k))
                     Next k
                 Next i
-                For i = 1 To ._Sentence(S)._numPredicates
+                For i = ._Sentence(S)._cumNumPredicates + 1 To ._Sentence(S)._cumNumPredicates + ._Sentence(S)._numPredicates
                     scanWord = ._Predicate(i)._Infinitiv
                     ' Only slots 1 to 10 of the verb tables are read, so a verb table may hold at
                     ' most 10 entries. The first, second, seventh, eighth and twelfth verb tables
