@@ -142,8 +142,8 @@ Public Class ConverterTests
         End Using
     End Sub
 
-    ' Level E is counted anew on each run, area D holds topic 26, and a 5-character E code joins
-    ' its group while another group exists.
+    ' Level E is counted anew on each run, area D holds topic 26, and 5-character E codes, alone
+    ' or two in a line, join their group while another group exists.
     <Fact>
     Public Sub List2Voca_MendedCountsAndECode()
         Using form As New ConvList2Voca.FormConvert()
@@ -151,12 +151,12 @@ Public Class ConverterTests
             Dim folder As String = ""
             For run As Integer = 1 To 2
                 folder = Start(form, form.ButtonStart, List002(
-                    "Gp:F012#Farben#26*-", "Set Nv:EX", "Exp ins Blaue {26} <E0001>", "Exp aufs Geratewohl <E0001>"))
+                    "Gp:F012#Farben#26*-", "Set Nv:EX", "Exp ins Blaue {26} <E0001>", "Exp aufs Geratewohl <E0001>", "Set Off", "Exp querfeldein <E0001 E0002>"))
             Next
             Dim xml As String = File.ReadAllText(Path.Combine(folder, "VocaAutoGen.xml"))
             Assert.Contains("EX/technical     00002", xml)
             Assert.Contains("D/Allgemeine und Strukturelle Begriffe 00001 / 001", xml)
-            Assert.Equal("Exp00001 Exp00002", Members(Load(folder, "VocaAutoGen.xml"), "E0001"))
+            Assert.Equal("Exp00001 Exp00002 Exp00003", Members(Load(folder, "VocaAutoGen.xml"), "E0001"))
         End Using
     End Sub
 
@@ -192,12 +192,13 @@ Public Class ConverterTests
             For run As Integer = 1 To 2
                 folder = Start(form, form.ButtonStart, List003("Gp:F012#Farben#26*-", "Set Nv:EX",
                     "Exp" & vbTab & "Exp" & vbTab & "1" & vbTab & "ins Blaue" & vbTab & "into the blue" & vbTab & "{26}" & vbTab & "<E0001>",
-                    "Exp" & vbTab & "Exp" & vbTab & "2" & vbTab & "aufs Geratewohl" & vbTab & "at random" & vbTab & "<E0001>"))
+                    "Exp" & vbTab & "Exp" & vbTab & "2" & vbTab & "aufs Geratewohl" & vbTab & "at random" & vbTab & "<E0001>", "Set Off",
+                    "Exp" & vbTab & "Exp" & vbTab & "3" & vbTab & "querfeldein" & vbTab & "across country" & vbTab & "<E0001 E0002>"))
             Next
             Dim xml As String = File.ReadAllText(Path.Combine(folder, "VocaAutoGen.xml"))
             Assert.Contains("EX/technical     00002", xml)
             Assert.Contains("D/Allgemeine und Strukturelle Begriffe 00001 / 001", xml)
-            Assert.Equal("Exp00001 Exp00002", Members(Load(folder, "VocaAutoGen.xml"), "E0001"))
+            Assert.Equal("Exp00001 Exp00002 Exp00003", Members(Load(folder, "VocaAutoGen.xml"), "E0001"))
         End Using
     End Sub
 

@@ -596,18 +596,18 @@ Partial Public Class FormConvert
         Dim am1 As Int32
         Dim found As Boolean = False
         Dim grouptmp As grouptype
-        ' grpID is read in steps of five: segment i starts at i * 5, so "ABCD EFGH" (length 9)
-        ' gives gcnt = 1 and checks "ABCD" and "EFGH". A 5-character E code is one segment, read
-        ' whole.
-        gcnt = CInt(Math.Floor(grpID.Length / 5))
-        If grpID.Length = 5 Then gcnt = 0
+        ' Codes of four characters stand in steps of five, so "ABCD EFGH" (length 9) gives gcnt = 1
+        ' and checks "ABCD" and "EFGH". Codes of five characters, which checkword accepts at
+        ' lengths 5, 11, 17 and so on, stand in steps of six.
+        Dim width As Int32 = If((grpID.Length - 4) Mod 5 = 0, 4, 5)
+        gcnt = CInt(Math.Floor(grpID.Length / (width + 1)))
         ' The cap of 10 keeps i within idx(0) to idx(10).
         If gcnt > 10 Then gcnt = 10
         'check if group existing
         For i = 0 To gcnt
             ' Exit For stops at the first matching group for each segment.
             For j As Int32 = 1 To groupAll.Count - 1
-                If grpID.Substring(i * 5, If(grpID.Length = 5, 5, 4)) = groupAll(j).ID Then
+                If grpID.Substring(i * (width + 1), width) = groupAll(j).ID Then
                     found = True
                     idx(i) = j
                     Exit For

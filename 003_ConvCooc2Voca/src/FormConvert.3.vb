@@ -617,10 +617,10 @@ Partial Public Class FormConvert
         Dim newgrp As grouptype
 
         ' E.g. "F233" (length 4) gives 0, one code at 0; "F233 K100" (length 9) gives 1, codes at
-        ' 0 and 5; a 5-character E code gives 0 and is read whole. The cap of 10 matches grpfound,
-        ' which has 11 slots.
-        grpcnt = Math.Floor(grpID.Length / 5)
-        If grpID.Length = 5 Then grpcnt = 0
+        ' 0 and 5. Codes of five characters (lengths 5, 11, 17, ...) stand in steps of six. The cap
+        ' of 10 matches grpfound, which has 11 slots.
+        Dim width As Integer = If((grpID.Length - 4) Mod 5 = 0, 4, 5)
+        grpcnt = Math.Floor(grpID.Length / (width + 1))
         If grpcnt > 10 Then
 
             grpcnt = 10
@@ -633,7 +633,7 @@ Partial Public Class FormConvert
             ' loop, so every code is looked up.
             For j = 1 To groupAll.Count - 1
 
-                If grpID.Substring(i * 5, If(grpID.Length = 5, 5, 4)) = groupAll(j).ID Then      'group already exists
+                If grpID.Substring(i * (width + 1), width) = groupAll(j).ID Then      'group already exists
 
                     grpfnd = True                                       'set variable grpfnd to true
                     grpfound(i) = j                                     'set group pointer in array grpfound to present group
