@@ -20,12 +20,27 @@ Public Class CynezoSentenceTests
     End Function
 
     ''' <summary>
-    ''' The example with its text changed, written to a temporary file.
+    ''' The example with its text changed (old and new text in pairs), written to a temporary file.
     ''' </summary>
-    Private Shared Function ExampleWith(oldText As String, newText As String) As String
+    Private Shared Function ExampleWith(ParamArray edits As String()) As String
         Dim xmlFile As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".xml")
-        File.WriteAllText(xmlFile, File.ReadAllText(Example).Replace(oldText, newText))
+        Dim text As String = File.ReadAllText(Example)
+        For i As Integer = 0 To edits.Length - 1 Step 2
+            text = text.Replace(edits(i), edits(i + 1))
+        Next
+        File.WriteAllText(xmlFile, text)
         Return xmlFile
+    End Function
+
+    ''' <summary>
+    ''' A subject as the sentence file holds it: a noun with article, its number, an original
+    ''' adverb, an active present participle and the duplicate word.
+    ''' </summary>
+    Private Shared Function Subject(noun As String, number As String, adverb As String, participle As String, duplicate As String) As String
+        Return "<Subjekt><SubNominativ>" & noun & "</SubNominativ><SubType>Nomen</SubType><SubGenus>m</SubGenus><SubNumerus>" & number &
+            "</SubNumerus><SubArtikel>1</SubArtikel><SubAdjektiv></SubAdjektiv><SubAdjType></SubAdjType><SubAdjKomp></SubAdjKomp><SubAdverb>" & adverb &
+            "</SubAdverb><SubAdvType>Original</SubAdvType><SubAdvKomp>Positiv</SubAdvKomp><SubPartizip>" & participle &
+            "</SubPartizip><SubParTemp>Praesens</SubParTemp><SubParMod>Indikativ</SubParMod><SubParGenV>Aktiv</SubParGenV><SubDuplikat>" & duplicate & "</SubDuplikat></Subjekt>"
     End Function
 
     Private Shared Function Texts(nodes As TreeNodeCollection) As String()
@@ -97,6 +112,17 @@ Public Class CynezoSentenceTests
     End Sub
 
     <Fact>
+    Public Sub DetectKnowsCroatianVerbsByTheirEnding()
+        Dim form = Open(ExampleWith("verstehen", "razumjeti"))
+        Watch()
+        form.MenuDetect.PerformClick()
+        Done()
+        Dim chosen As Integer = form.ComboBoxLanguage.SelectedIndex
+        form.ComboBoxLanguage.SelectedIndex = 0
+        Assert.Equal(11, chosen)
+    End Sub
+
+    <Fact>
     Public Sub DetectTellsWhenNoLanguageWins()
         Dim form = Open(ExampleWith("verstehen", "sehen"))
         Watch()
@@ -108,7 +134,8 @@ Public Class CynezoSentenceTests
 
     <Fact>
     Public Sub SavedFileOpensAgainToTheSameTreeWithItsJunction()
-        Dim form = Open(Example)
+        ' The second sentence also holds a particle.
+        Dim form = Open(ExampleWith("</Junktion>", "</Junktion><Partikel><ParText>nicht</ParText><ParType>Negation</ParType></Partikel>"))
         Dim before As String = TreeText(form.TreeViewGrammatik.Nodes)
         Dim saved As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".xml")
         writeGrammar(saved)
@@ -118,6 +145,7 @@ Public Class CynezoSentenceTests
         Assert.Equal("Der Hund sieht die Katze. Und die Katze versteht den Hund.", form.RichTextBoxOriginal.Text)
         Assert.Equal(1, pubDataGrammar.countJunction)
         Assert.Equal("Konjunktion", pubDataGrammar._Junction(1)._Type)
+        Assert.Equal("Negation", pubDataGrammar._Particle(1)._Type)
         Assert.Equal("Punkt", pubDataGrammar._Interpunct(2)._Type)
         File.Delete(saved)
     End Sub
@@ -142,6 +170,26 @@ Public Class CynezoSentenceTests
         form.MenuTranslate.PerformClick()
         Done()
         Assert.Equal("Kiun la hundo vidas . kaj la kato komprenas la hundon . ", form.TextBoxEsperanto.Text)
+        ' "..., den der Hund im Haus sieht": the other objects follow in their usual place.
+        form = Open(ExampleWith("<ObjNominativ>Katze</ObjNominativ><ObjType>Nomen</ObjType><ObjKasus>4</ObjKasus><ObjGenus>f</ObjGenus><ObjNumerus>1</ObjNumerus><ObjArtikel>1", "<ObjNominativ>der</ObjNominativ><ObjType>Relativpron</ObjType><ObjKasus>4</ObjKasus><ObjGenus>m</ObjGenus><ObjNumerus>1</ObjNumerus><ObjArtikel>0",
+            "<ObjDuplikat></ObjDuplikat></Objekt>", "<ObjDuplikat></ObjDuplikat></Objekt><Objekt><ObjNominativ>Haus</ObjNominativ><ObjType>Nomen</ObjType><ObjKasus></ObjKasus><ObjGenus>n</ObjGenus><ObjNumerus>1</ObjNumerus><ObjArtikel>1</ObjArtikel><ObjAdjektiv></ObjAdjektiv><ObjAdjType></ObjAdjType><ObjAdjKomp></ObjAdjKomp><ObjAdverb></ObjAdverb><ObjAdvType></ObjAdvType><ObjAdvKomp></ObjAdvKomp><ObjPartizip></ObjPartizip><ObjParTemp></ObjParTemp><ObjParMod></ObjParMod><ObjParGenV></ObjParGenV><ObjPraeposition>in</ObjPraeposition><ObjDuplikat></ObjDuplikat></Objekt>"))
+        form.MenuTranslate.PerformClick()
+        Assert.Equal("Kiun la hundo vidas en la domo . kaj la kato komprenas la hundon en la domo . ", form.TextBoxEsperanto.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ParticipleAndAdverbStayWithTheirOwnWord()
+        ' Two more subjects before the first: the participle belongs to the first of them only,
+        ' an adverb takes no plural "j", and a derived adverb missing from the vocabulary is
+        ' reported.
+        Dim form = Open(ExampleWith("<Subjekt><SubNominativ>Hund", Subject("Hund", "2", "schnell", "sehen", "") & Subject("Katze", "1", "", "", "und") & "<Subjekt><SubNominativ>Hund",
+            "<PreAdverb></PreAdverb><PreAdvType></PreAdvType><PreAdvKomp></PreAdvKomp>", "<PreAdverb>rot</PreAdverb><PreAdvType>Derivat</PreAdvType><PreAdvKomp>Positiv</PreAdvKomp>"))
+        Watch()
+        form.MenuTranslate.PerformClick()
+        Done()
+        Assert.Empty(Titles)
+        Assert.Equal("La rapide hundoj vidanta kaj la kato la hundo vidas <!notfound!> la katon . kaj la kato komprenas <!notfound!> la hundon . ", form.TextBoxEsperanto.Text)
+        Assert.Equal("Not in Vocabulary: , rot, rot", form.TextBoxFehler.Text)
     End Sub
 
     <Fact>

@@ -22,7 +22,7 @@ Partial Module TranslateEsperanto
         ' namespace. Readers must match the German tag names exactly as written, including
         ' Junktion and Preadikat.
         PrintLine(iFile, "<Esperanto xmlns:esp='http://www.esperanto.de'>")
-        PrintLine(iFile, vbTab & "<Original>" & pubDataGrammar._Original & "</Original>")
+        PrintLine(iFile, vbTab & "<Original>" & System.Security.SecurityElement.Escape(pubDataGrammar._Original) & "</Original>")
 
         ' Sentences are numbered from 1 to countSentence. With zero sentences the file holds only
         ' the root element and Original.

@@ -224,10 +224,9 @@ subjects:
                     ElseIf pubDataGrammar._Subject(n)._AdvType = "Derivat" Then
                         adverb = lookForExpr(language, pubDataGrammar._Subject(n)._Adverb, WordType.Adjective)
                         ' A derived adverb takes the adjective form and swaps its last letter for
-                        ' "e": "bona" becomes "bone". This runs before the empty check below, so
-                        ' the lookup must give at least one character. An empty result makes
-                        ' Substring get a length of -1, which throws.
-                        adverb = adverb.Substring(0, Len(adverb) - 1) & "e"
+                        ' "e": "bona" becomes "bone". An empty lookup stays empty for the
+                        ' not-found check below.
+                        If (adverb <> "") Then adverb = adverb.Substring(0, Len(adverb) - 1) & "e"
                     Else
                         MsgBox("Sentence No." & k.ToString & "/Adverb of Subject No." & i.ToString & ": Type not known: " & pubDataGrammar._Subject(n)._AdvType, MsgBoxStyle.Critical, "Translator")
                         translateToEsperanto = "<!key word error!>"
@@ -248,7 +247,7 @@ subjects:
                         translateToEsperanto = "<!key word error!>"
                         Exit Function
                     End If
-                    adverb = kadv & " " & adverb & buffer2
+                    adverb = kadv & " " & adverb
                 Else
                     adverb = ""
                 End If
@@ -317,6 +316,8 @@ subjects:
                     ' ending is added: "ami" with "inta" gives "aminta". A missing verb has
                     ' already become "<!notfound!>", so this gives "<!notfound!" plus the ending.
                     participe = participe.Substring(0, Len(participe) - 1) & buffer4
+                Else
+                    participe = ""
                 End If
                 ' The Duplicate word is written in front of the second and later members of a
                 ' repeated part only. On the first member (i = 1) it is ignored, so there is no
@@ -375,9 +376,8 @@ subjects:
                     ElseIf pubDataGrammar._Predicate(n)._AdvType = "Derivat" Then
                         adverb = lookForExpr(language, pubDataGrammar._Predicate(n)._Adverb, WordType.Adjective)
                         ' The adjective form has its last letter replaced by "e". As with
-                        ' subjects, this runs before the not-found check, so an empty lookup
-                        ' throws here.
-                        adverb = adverb.Substring(0, Len(adverb) - 1) & "e"
+                        ' subjects, an empty lookup stays empty for the not-found check.
+                        If (adverb <> "") Then adverb = adverb.Substring(0, Len(adverb) - 1) & "e"
                     Else
                         MsgBox("Sentence No." & k.ToString & "/Adverb of Predicate No." & i.ToString & ": Type not known: " & pubDataGrammar._Predicate(n)._AdvType, MsgBoxStyle.Critical, "Translator")
                         translateToEsperanto = "<!key word error!>"
@@ -398,7 +398,7 @@ subjects:
                         translateToEsperanto = "<!key word error!>"
                         Exit Function
                     End If
-                    adverb = kadv & " " & adverb & buffer2
+                    adverb = kadv & " " & adverb
                 Else
                     adverb = ""
                 End If
@@ -537,8 +537,8 @@ subjects:
             particle = ""
 
 done:
-            ' Set only when the early pass already wrote an object for this sentence. It is reset
-            ' to False for each sentence before any jump.
+            ' Set when the early pass wrote an object for this sentence; it is reset to False for
+            ' each sentence before any jump, and again before the normal pass.
             If (doneObject = False) Then
                 For i = 1 To pubDataGrammar._Sentence(k)._numObjects
                     n = i + pubDataGrammar._Sentence(k)._cumNumObjects
@@ -573,8 +573,7 @@ done:
                     objectCase = pubDataGrammar._Object(n)._Case
                     ' objectCase is a string matched against integer cases. Case 1 adds nothing, 2
                     ' puts "de" in front, 3 puts "al" in front, and 4 adds the suffix "n". Any
-                    ' other value matches no branch and keeps the empty values from the reset
-                    ' above.
+                    ' other value, an empty one too, adds nothing.
                     Select Case objectCase
                         Case 1
                             buffer1 = ""
@@ -588,19 +587,20 @@ done:
                         Case 4
                             buffer1 = ""
                             caseSuffix = "n"
+                        Case Else
+                            buffer1 = ""
+                            caseSuffix = ""
                     End Select
                     ' A preposition replaces the case marking: it takes the place of "de"/"al",
                     ' and the accusative "n" is dropped.
                     If (pubDataGrammar._Object(n)._Preposition <> "") Then
                         preposition = lookForExpr(language, pubDataGrammar._Object(n)._Preposition, WordType.Preposition)
-                        ' buffer1 takes the looked-up preposition before the not-found check. Only
-                        ' the error list records the missing word.
-                        buffer1 = preposition
                         caseSuffix = ""
                         If (preposition = "") Then
                             preposition = "<!notfound!>"
                             error_lines = error_lines & ", " & pubDataGrammar._Object(n)._Preposition
                         End If
+                        buffer1 = preposition
                     End If
                     If (pubDataGrammar._Object(n)._Adjective <> "") Then
                         If pubDataGrammar._Object(n)._AdjType = "Possesiv" Then
@@ -638,10 +638,9 @@ done:
                             adverb = lookForExpr(language, pubDataGrammar._Object(n)._Adverb, WordType.Adverb)
                         ElseIf pubDataGrammar._Object(n)._AdvType = "Derivat" Then
                             adverb = lookForExpr(language, pubDataGrammar._Object(n)._Adverb, WordType.Adjective)
-                            ' The adjective form has its last letter replaced by "e". The lookup
-                            ' must not be empty, because the replacement runs before the not-found
-                            ' check.
-                            adverb = adverb.Substring(0, Len(adverb) - 1) & "e"
+                            ' The adjective form has its last letter replaced by "e". An empty
+                            ' lookup stays empty for the not-found check.
+                            If (adverb <> "") Then adverb = adverb.Substring(0, Len(adverb) - 1) & "e"
                         Else
                             MsgBox("Sentence No." & k.ToString & "/Adverb of Object No." & i.ToString & ": Type not known: " & pubDataGrammar._Object(n)._AdvType, MsgBoxStyle.Critical, "Translator")
                             translateToEsperanto = "<!key word error!>"
@@ -662,7 +661,7 @@ done:
                             translateToEsperanto = "<!key word error!>"
                             Exit Function
                         End If
-                        adverb = kadv & " " & adverb & buffer2
+                        adverb = kadv & " " & adverb
                     Else
                         adverb = ""
                     End If
@@ -723,6 +722,8 @@ done:
                             Exit Function
                         End If
                         participe = participe.Substring(0, Len(participe) - 1) & buffer4
+                    Else
+                        participe = ""
                     End If
                     If (pubDataGrammar._Object(n)._Duplicate <> "" And i > 1) Then
                         buffer3 = lookForExpr(language, pubDataGrammar._Object(n)._Duplicate, WordType.Junction)
@@ -735,9 +736,8 @@ done:
                     End If
                     ' On the normal pass (flag True) every object is written except a relative
                     ' pronoun in a case above 1. On the early pass (flag False) only such a
-                    ' pronoun is written. doneObject records that something was written, and a
-                    ' later pass over the objects is skipped when it is set.
-                    If ((flag = True And Not (pubDataGrammar._Object(n)._Type = "Relativpron" And pubDataGrammar._Object(n)._Case > 1)) Or (flag = False And (pubDataGrammar._Object(n)._Type = "Relativpron" And pubDataGrammar._Object(n)._Case > 1))) Then
+                    ' pronoun is written. doneObject records that something was written.
+                    If ((flag = True And Not (pubDataGrammar._Object(n)._Type = "Relativpron" And CInt(Val(pubDataGrammar._Object(n)._Case)) > 1)) Or (flag = False And (pubDataGrammar._Object(n)._Type = "Relativpron" And CInt(Val(pubDataGrammar._Object(n)._Case)) > 1))) Then
                         ' The noun gets the same ending order as its adjective: plural "j" first,
                         ' then case suffix "n".
                         concat = concat & " " & buffer3 & " " & buffer1 & " " & buffer & " " & adjective & " " & adverb & " " & expr & buffer2 & caseSuffix & " " & participe
@@ -747,9 +747,10 @@ done:
             End If
 
             ' The early pass for a fronted relative pronoun ends here and jumps back to the
-            ' subjects. On that return, flag is True, so this branch is taken only once per
-            ' sentence.
+            ' subjects; the normal pass then writes the other objects. On that return, flag is
+            ' True, so this branch is taken only once per sentence.
             If (flag = False) Then
+                doneObject = False
                 GoTo subjects
             End If
             ' Punctuation is added without a leading space, so it sticks to the word before it.

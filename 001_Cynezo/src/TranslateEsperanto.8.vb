@@ -373,8 +373,8 @@ Partial Module TranslateEsperanto
                 For i = ._Sentence(S)._cumNumPredicates + 1 To ._Sentence(S)._cumNumPredicates + ._Sentence(S)._numPredicates
                     scanWord = ._Predicate(i)._Infinitiv
                     ' Only slots 1 to 10 of the verb tables are read, so a verb table may hold at
-                    ' most 10 entries. The first, second, seventh, eighth and twelfth verb tables
-                    ' are matched as prefixes, the rest as suffixes.
+                    ' most 10 entries. The first, second, seventh and eighth verb tables are
+                    ' matched as prefixes, the rest as suffixes.
                     For k = 1 To 10
                         numDeu += checkPrefix(scanWord, pubDeuVerb(k))
                         numEng += checkPrefix(scanWord, pubEngVerb(k))
@@ -387,7 +387,7 @@ Partial Module TranslateEsperanto
                         numGre += checkSuffix(scanWord, pubGreVerb(k))
                         numRus += checkSuffix(scanWord, pubRusVerb(k))
                         numPol += checkSuffix(scanWord, pubPolVerb(k))
-                        numCro += checkPrefix(scanWord, pubCroVerb(k))
+                        numCro += checkSuffix(scanWord, pubCroVerb(k))
                     Next k
                 Next i
             Next S
