@@ -139,6 +139,8 @@ Partial Module TranslateEsperanto
         ' as inFile. Encoding.ASCII writes every character that no rule below replaces as "?", and
         ' it writes no byte-order mark. Passing False overwrites any existing outFile.
         sw = New StreamWriter(outFile, False, Encoding.ASCII)
+        ' The legacy Replace below gives Nothing for an empty text, so an empty input stays empty.
+        If line = "" Then sw.Close() : Return
 
         ' Char 34 is the double quote, which forms the umlaut accent, so "ä" becomes \"a.
         c1 = Convert.ToChar(34)
@@ -164,7 +166,7 @@ Partial Module TranslateEsperanto
         line = Replace(line, "ā", "\={a}").Replace("ă", "\u{a}").Replace("ą", "\c{a}").Replace("ć", "\'{c}").Replace("ĉ", "\^{c}").Replace("ċ", "\.{c}").Replace("č", "\v{c}")
         line = Replace(line, "ď", "\'{d}").Replace("đ", "\={d}").Replace("ē", "\={e}").Replace("ĕ", "\u{e}").Replace("ė", "\.{e}").Replace("ę", "\c{e}").Replace("ě", "\v{e}")
         line = Replace(line, "ĝ", "\^{g}").Replace("ğ", "\u{g}").Replace("ġ", "\.{g}").Replace("ģ", "\'{g}").Replace("ĥ", "\^{h}").Replace("ħ", "\={h}")
-        line = Replace(line, "ĩ", "\~{i}").Replace("ī", "\={i}").Replace("ĭ", "\u{i}").Replace("į", "\c{i}").Replace("ı", "\^{i}").Replace("ĵ", "\^{j}").Replace("ķ", "\c{k}")
+        line = Replace(line, "ĩ", "\~{i}").Replace("ī", "\={i}").Replace("ĭ", "\u{i}").Replace("į", "\c{i}").Replace("ı", "{\i}").Replace("ĵ", "\^{j}").Replace("ķ", "\c{k}")
         line = Replace(line, "ĺ", "\'{l}").Replace("ļ", "\c{l}").Replace("ł", "{\l}").Replace("ń", "\'{n}").Replace("ņ", "\c{n}").Replace("ň", "\v{n}")
         line = Replace(line, "ō", "\={o}").Replace("ŏ", "\u{o}").Replace("ő", "\H{o}").Replace("ŕ", "\'{r}").Replace("ŗ", "\c{r}").Replace("ř", "\v{r}")
         line = Replace(line, "ś", "\'{s}").Replace("ŝ", "\^{s}").Replace("ş", "\c{s}").Replace("ș", "\c{s}").Replace("š", "\v{s}").Replace("ţ", "\c{t}").Replace("ț", "\c{t}").Replace("ť", "\'{t}").Replace("ŧ", "\={t}")
@@ -174,7 +176,7 @@ Partial Module TranslateEsperanto
         line = Replace(line, "Ď", "\v{D}").Replace("Đ", "\={D}").Replace("Ē", "\={E}").Replace("Ĕ", "\u{E}").Replace("Ė", "\.{E}").Replace("Ę", "\c{E}").Replace("Ě", "\v{E}")
         line = Replace(line, "Ĝ", "\^{G}").Replace("Ğ", "\u{G}").Replace("Ġ", "\.{G}").Replace("Ģ", "\c{G}").Replace("Ĥ", "\^{H}").Replace("Ħ", "\={H}")
         line = Replace(line, "Ĩ", "\~{I}").Replace("Ī", "\={I}").Replace("Ĭ", "\u{I}").Replace("Į", "\c{I}").Replace("İ", "\.{I}").Replace("Ĵ", "\^{J}").Replace("Ķ", "\c{K}")
-        line = Replace(line, "Ĺ", "\'{L}").Replace("Ļ", "\c{L}").Replace("Ľ", "\'{L}").Replace("Ŀ", "\.{L}").Replace("Ł", "{\L}").Replace("Ń", "\'{N}").Replace("Ņ", "\c{N}").Replace("Ň", "\v{N}")
+        line = Replace(line, "Ĺ", "\'{L}").Replace("Ļ", "\c{L}").Replace("Ľ", "\v{L}").Replace("Ŀ", "\.{L}").Replace("Ł", "{\L}").Replace("Ń", "\'{N}").Replace("Ņ", "\c{N}").Replace("Ň", "\v{N}")
         line = Replace(line, "Ō", "\={O}").Replace("Ŏ", "\u{O}").Replace("Ő", "\H{O}").Replace("Ŕ", "\'{R}").Replace("Ŗ", "\c{R}").Replace("Ř", "\v{R}")
         line = Replace(line, "Ś", "\'{S}").Replace("Ŝ", "\^{S}").Replace("Ş", "\c{S}").Replace("Ș", "\c{S}").Replace("Š", "\v{S}").Replace("Ţ", "\c{T}").Replace("Ț", "\c{T}").Replace("Ť", "\'{T}").Replace("Ŧ", "\={T}")
         line = Replace(line, "Ũ", "\~{U}").Replace("Ū", "\={U}").Replace("Ŭ", "\u{U}").Replace("Ů", "\r{U}").Replace("Ű", "\H{U}").Replace("Ų", "\c{U}")
@@ -189,7 +191,7 @@ Partial Module TranslateEsperanto
         line = Replace(line, "ф", "f").Replace("х", "kh").Replace("ц", "ts").Replace("ч", "ch").Replace("ш", "sh").Replace("щ", "shch")
         line = Replace(line, "ъ", "p2").Replace("ы", "y").Replace("ь", "p1").Replace("э", "e1").Replace("ю", "yu").Replace("я", "ya")
         line = Replace(line, "А", "A").Replace("Б", "B").Replace("В", "V").Replace("Г", "G").Replace("Д", "D")
-        line = Replace(line, "Е", "E").Replace("Ё", "\" & c1 & "E").Replace("Ж", "Zh").Replace("З", "Z").Replace("И", "I").Replace("Й", "\U{i}")
+        line = Replace(line, "Е", "E").Replace("Ё", "\" & c1 & "E").Replace("Ж", "Zh").Replace("З", "Z").Replace("И", "I").Replace("Й", "\U{I}")
         line = Replace(line, "К", "K").Replace("Л", "L").Replace("М", "M").Replace("Н", "N").Replace("О", "O")
         line = Replace(line, "П", "P").Replace("Р", "R").Replace("С", "S").Replace("Т", "T").Replace("У", "U")
         line = Replace(line, "Ф", "F").Replace("Х", "Kh").Replace("Ц", "Ts").Replace("Ч", "Ch").Replace("Ш", "Sh").Replace("Щ", "Shch")
@@ -197,7 +199,7 @@ Partial Module TranslateEsperanto
 
         line = Replace(line, "ѐ", "\`{\cyre}").Replace("ђ", "dj").Replace("ѓ", "\'g").Replace("є", "e2").Replace("ѕ", "d3")
         line = Replace(line, "і", "i1").Replace("ї", "\cyryi").Replace("ј", "j").Replace("љ", "lj").Replace("њ", "nj")
-        line = Replace(line, "ћ", "c1").Replace("ќ", "\'k").Replace("ѝ", "\`{\cyri}").Replace("ў", "\U{\curu}").Replace("џ", "d2")
+        line = Replace(line, "ћ", "c1").Replace("ќ", "\'k").Replace("ѝ", "\`{\cyri}").Replace("ў", "\U{\cyru}").Replace("џ", "d2")
         line = Replace(line, "Ѐ", "\`{\CYRE}").Replace("Ђ", "Dj").Replace("Ѓ", "\'G").Replace("Є", "E2").Replace("Ѕ", "D3")
         line = Replace(line, "І", "I1").Replace("Ї", "\CYRYI").Replace("Ј", "J").Replace("Љ", "Lj").Replace("Њ", "Nj")
         line = Replace(line, "Ћ", "C1").Replace("Ќ", "\'K").Replace("Ѝ", "\`{\CYRI}").Replace("Ў", "\U{\CYRU}").Replace("Џ", "D2")
