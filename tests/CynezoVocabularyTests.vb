@@ -71,6 +71,7 @@ Public Class CynezoVocabularyTests
         Assert.Equal(1, book._Tables(0))
         Assert.Equal(2, book._Words(0))
         Assert.Contains("\documentclass[11pt,twoside]{report}", tex)
+        Assert.Contains("\usepackage[german]{babel}", tex)
         Assert.Contains("\chapter{Tiere}", tex)
         Assert.Contains("\section{Gy\H{o}r, \H{O}rs\'{e}g, \c{G}ipka, Jel\'{g}ava}", tex)
         Assert.Contains(" Haustiere f\""ur Kinder", tex)
@@ -92,6 +93,7 @@ Public Class CynezoVocabularyTests
         Assert.Equal({2L, 2L, 0L, 0L}, book._Words)
         ' Every file holds every chapter and section; a group's table goes to the file of its level.
         For part As Integer = 1 To 3
+            Assert.Contains("\usepackage[english]{babel}", tex(part))
             Assert.Contains("\chapter{Animals}", tex(part))
             Assert.Contains("\section{Pets}", tex(part))
         Next
@@ -100,6 +102,27 @@ Public Class CynezoVocabularyTests
         Assert.Contains("Hund & dog \\", tex(1))
         Assert.DoesNotContain("\begin{tabular}", tex(2) & tex(3))
         Directory.Delete(folder, True)
+    End Sub
+
+    <Fact>
+    Public Sub ExportsWithGreekAndRussianLoadBothInBabel()
+        Dim folder As String = TempFolder()
+        ImportGroups(folder)
+        pubVocabularyNom(1)._GreNomen = "σκύλος" : pubVocabularyNom(1)._RusNomen = "собака"
+        pubVocabularyNom(2)._GreNomen = "γάτα" : pubVocabularyNom(2)._RusNomen = "кошка"
+        Try
+            ' German first column, Greek and Russian columns
+            Assert.Equal(2L, exportGroupsBySubthemes(Path.Combine(folder, "groups.tex"), 1, 1, 1, 9, 10, 1)._Words(0))
+            Dim tex As String = File.ReadAllText(Path.Combine(folder, "groups.tex"))
+            Assert.Contains("\usepackage[greek,russian,german]{babel}", tex)
+            Assert.Contains("Hund & \foreignlanguage{greek}{sk'uloc} & \foreignlanguage{russian}{sobaka} \\", tex)
+            Assert.Equal(2L, exportGroupsBySubthemesTwoParts(Path.Combine(folder, "book.tex"), 1, 2, 1, 10, 9, 1)._Words(0))
+            Assert.Contains("\usepackage[greek,russian,english]{babel}", File.ReadAllText(Path.Combine(folder, "book1.tex")))
+        Finally
+            pubVocabularyNom(1)._GreNomen = "***" : pubVocabularyNom(1)._RusNomen = "***"
+            pubVocabularyNom(2)._GreNomen = "***" : pubVocabularyNom(2)._RusNomen = "***"
+            Directory.Delete(folder, True)
+        End Try
     End Sub
 
 End Class

@@ -162,14 +162,19 @@ Partial Module TranslateEsperanto
         objWriter2.WriteLine("% compiling with LuaLaTeX or XeLaTeX recommended")
         If Lang21 = 9 Or Lang22 = 9 Then
             objWriter2.WriteLine("\usepackage[OT2,T1]{fontenc}")
-            objWriter2.WriteLine("\usepackage[greek," & languages(titGerEng) & "]{babel}")
+            ' Russian cells beside Greek ones need babel's russian as well.
+            If Lang21 = 10 Or Lang22 = 10 Then
+                objWriter2.WriteLine("\usepackage[greek,russian," & languages(titGerEng) & "]{babel}")
+            Else
+                objWriter2.WriteLine("\usepackage[greek," & languages(titGerEng) & "]{babel}")
+            End If
             objWriter2.WriteLine("% " & speclanguages(1))
         ElseIf Lang21 = 10 Or Lang22 = 10 Then
             objWriter2.WriteLine("\usepackage[OT2,T1]{fontenc}")
             objWriter2.WriteLine("\usepackage[russian," & languages(titGerEng) & "]{babel}")
             objWriter2.WriteLine("% " & speclanguages(2))
         Else
-            objWriter2.WriteLine("\usepackage{" & languages(titGerEng) & "}")
+            objWriter2.WriteLine("\usepackage[" & languages(titGerEng) & "]{babel}")
         End If
         objWriter2.WriteLine("% \usepackage{" & languages(titGerEng) & "}")
         objWriter2.WriteLine("% \usepackage[ngerman]{babel}")

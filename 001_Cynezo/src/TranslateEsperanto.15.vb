@@ -292,12 +292,17 @@ Partial Module TranslateEsperanto
             ' first.
             If Lang21 = 9 Or Lang22 = 9 Then
                 sw(thmLang).WriteLine("\usepackage[OT2,T1]{fontenc}")
-                sw(thmLang).WriteLine("\usepackage[greek," + docLang(titGerEng) + "]{babel}")
+                ' Russian cells beside Greek ones need babel's russian as well.
+                If Lang21 = 10 Or Lang22 = 10 Then
+                    sw(thmLang).WriteLine("\usepackage[greek,russian," + docLang(titGerEng) + "]{babel}")
+                Else
+                    sw(thmLang).WriteLine("\usepackage[greek," + docLang(titGerEng) + "]{babel}")
+                End If
             ElseIf Lang21 = 10 Or Lang22 = 10 Then
                 sw(thmLang).WriteLine("\usepackage[OT2,T1]{fontenc}")
                 sw(thmLang).WriteLine("\usepackage[russian," + docLang(titGerEng) + "]{babel}")
             Else
-                sw(thmLang).WriteLine("\usepackage{" + docLang(titGerEng) + "}")
+                sw(thmLang).WriteLine("\usepackage[" + docLang(titGerEng) + "]{babel}")
 
             End If
 
