@@ -294,6 +294,7 @@ Partial Module TranslateEsperanto
                 For Ix = 1 To Iw
                     Dim Ik As Long = CLng(pubVocabularyGrp(Indx)._GrpMember(Ix).Substring(3))
                     Dim strType As String = pubVocabularyGrp(Indx)._GrpMember(Ix).Substring(0, 3)
+                    Dim mem1 As String = getWord2(Lang1, strType, Ik)
                     Dim mem2 As String = getWord2(Lang21, strType, Ik)
                     Dim mem3 As String
                     If Lang22 <> -1 Then
@@ -301,9 +302,9 @@ Partial Module TranslateEsperanto
                     Else
                         mem3 = "-----"
                     End If
-                    ' "***", "###" and "" mark a missing translation. This count checks only the
-                    ' translation columns, so Iz can exceed the rows printed below.
-                    If mem2 <> "***" And mem2 <> "###" And mem2 <> "" And mem3 <> "***" And mem3 <> "###" And mem3 <> "" Then Iz = Iz + 1
+                    ' "***", "###" and "" mark a missing word. This count checks every column, as
+                    ' the rows printed below do.
+                    If mem1 <> "***" And mem1 <> "###" And mem1 <> "" And mem2 <> "***" And mem2 <> "###" And mem2 <> "" And mem3 <> "***" And mem3 <> "###" And mem3 <> "" Then Iz = Iz + 1
                 Next
                 ' With val = 0, a group on this theme is printed even if it has no usable rows.
                 If pubVocabularyGrp(Indx)._GrpAllTheme = pubVocSubThemes(Iu, 1) And Iz >= val Then

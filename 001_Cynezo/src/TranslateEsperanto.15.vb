@@ -465,14 +465,15 @@ Partial Module TranslateEsperanto
 
 
                 ' Counts complete rows before anything is written, so the group can be filtered by
-                ' val and its height is known for page fitting. This count checks only the second
-                ' and third languages, while rows written below also need the first-language word.
+                ' val and its height is known for page fitting. Like the rows written below, it
+                ' needs a word in every column.
                 For lln = 1 To actLang
                     ' Each member is a three-letter word type followed by an index, e.g. "Nom123"
                     ' gives type "Nom" and index 123; a non-numeric tail makes CLng throw.
                     expLang1 = CLng(pubVocabularyGrp(gr)._GrpMember(lln).Substring(3))
                     pubVocab = pubVocabularyGrp(gr)._GrpMember(lln).Substring(0, 3)
 
+                    getLang1 = getWord2(Lang1, pubVocab, expLang1)
                     getLang21 = getWord2(Lang21, pubVocab, expLang1)
                     If Not Lang22 = -1 Then
                         getLang22 = getWord2(Lang22, pubVocab, expLang1)
@@ -480,7 +481,10 @@ Partial Module TranslateEsperanto
                         getLang22 = "-----"
                     End If
 
-                    If (getLang21 <> "***") And
+                    If (getLang1 <> "***") And
+                       (getLang1 <> "###") And
+                       (getLang1 <> "") And
+                       (getLang21 <> "***") And
                        (getLang21 <> "###") And
                        (getLang21 <> "") And
                        (getLang22 <> "***") And
