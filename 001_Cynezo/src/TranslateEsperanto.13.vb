@@ -30,6 +30,7 @@ Partial Module TranslateEsperanto
                 pubFlagInfo(2, index) = words(1)
 
             Loop
+            sr.Close()
             ' Rows start at 1 and the row count goes into (0, 0) as text, so three lines give "3".
             pubFlagInfo(0, 0) = CStr(index)
 
@@ -139,6 +140,8 @@ Partial Module TranslateEsperanto
         ' returned.
         If strLine <> "#CynezoImportFile#" Then
             MsgBox("Wrong File Format? Please read the Manual!", 48 + 0, "Special Text File Format")
+            sr.Close()
+            fs.Close()
             Return importTotal
         Else
         End If
@@ -166,16 +169,14 @@ Partial Module TranslateEsperanto
 
             fileLineIndex = fileLineIndex + 1
 
-            ' if word line is short return with message
-            If words.Count < 5 Then
+            ' if word line is short or its index no number return with message
+            If words.Count < 5 OrElse Not IsNumeric(words(2)) Then
                 MsgBox("Format of Line " & fileLineIndex.ToString & " (Word " & (fileLineIndex - 3).ToString & ") is not valid!" & vbNewLine & "Format is 'Count Type Index Eng_Meaning AnyLang'", 0 + 16, "Import aborted")
                 Exit Do
             End If
 
             ' get the type const, index of word and translation
             importType = words(1)
-            ' A non-numeric index column throws here rather than being reported as an invalid
-            ' line.
             importIndex = CLng(words(2))
             impWord = CStr(words(3))
             impAll = CStr(words(4))
@@ -356,63 +357,66 @@ Partial Module TranslateEsperanto
         line = 0
         i = 0
 
-        ' skip first lines
-        strLine = ""
-        strLine = sr.ReadLine()
-        ' The file must contain lines starting with "F001", "END-----", "-A/01" and "END-----" in
-        ' that order; if a marker is missing, ReadLine returns Nothing at the end and StartsWith
-        ' throws.
-        Do Until strLine.StartsWith("F001")
+        ' The file is closed also when a marker or a column is missing and reading throws.
+        Try
+            ' skip first lines
+            strLine = ""
             strLine = sr.ReadLine()
-        Loop
+            ' The file must contain lines starting with "F001", "END-----", "-A/01" and "END-----" in
+            ' that order; if a marker is missing, ReadLine returns Nothing at the end and StartsWith
+            ' throws.
+            Do Until strLine.StartsWith("F001")
+                strLine = sr.ReadLine()
+            Loop
 
-        Do Until strLine.StartsWith("END-----")
-            If Not strLine.StartsWith("--------") Then
-                words = regex.Split(strLine)
+            Do Until strLine.StartsWith("END-----")
+                If Not strLine.StartsWith("--------") Then
+                    words = regex.Split(strLine)
 
-                ' Linear search over the groups loaded; only the first group with a matching number
-                ' is updated, and lines with no matching group are ignored.
-                For grpIndex = 1 To countVocGroup
-                    If pubVocabularyGrp(grpIndex)._GrpNumber = words(0) Then
-                        line = line + 1
-                        pubVocabularyGrp(grpIndex)._GrpAllTheme = words(1)
-                        ' Group lines need at least four tab columns; with exactly four, both
-                        ' names take column 3.
-                        pubVocabularyGrp(grpIndex)._GrpAllName(1) = words(3)
-                        pubVocabularyGrp(grpIndex)._GrpAllName(2) = words(words.Length - 1)
-                        Exit For
-                    End If
-                Next
-            End If
-            strLine = sr.ReadLine()
-        Loop
+                    ' Linear search over the groups loaded; only the first group with a matching number
+                    ' is updated, and lines with no matching group are ignored.
+                    For grpIndex = 1 To countVocGroup
+                        If pubVocabularyGrp(grpIndex)._GrpNumber = words(0) Then
+                            line = line + 1
+                            pubVocabularyGrp(grpIndex)._GrpAllTheme = words(1)
+                            ' Group lines need at least four tab columns; with exactly four, both
+                            ' names take column 3.
+                            pubVocabularyGrp(grpIndex)._GrpAllName(1) = words(3)
+                            pubVocabularyGrp(grpIndex)._GrpAllName(2) = words(words.Length - 1)
+                            Exit For
+                        End If
+                    Next
+                End If
+                strLine = sr.ReadLine()
+            Loop
 
-        ' skip again
-        Do Until strLine.StartsWith("-A/01")
-            strLine = sr.ReadLine()
-        Loop
+            ' skip again
+            Do Until strLine.StartsWith("-A/01")
+                strLine = sr.ReadLine()
+            Loop
 
-        ' The "-A/01" line itself is stored as the first sub-theme; lines starting with "--------"
-        ' are separators.
-        Do Until strLine.StartsWith("END-----")
-            If Not strLine.StartsWith("--------") Then
-                words = regex.Split(strLine)
+            ' The "-A/01" line itself is stored as the first sub-theme; lines starting with "--------"
+            ' are separators.
+            Do Until strLine.StartsWith("END-----")
+                If Not strLine.StartsWith("--------") Then
+                    words = regex.Split(strLine)
 
-                i = i + 1
-                ' Sub-theme lines need at least three tab columns.
-                pubVocSubThemes(i, 1) = words(0)
-                pubVocSubThemes(i, 2) = words(2)
-                pubVocSubThemes(i, 3) = words(words.Length - 1)
-                pubVocSubThemes(i, 4) = words(1)
+                    i = i + 1
+                    ' Sub-theme lines need at least three tab columns.
+                    pubVocSubThemes(i, 1) = words(0)
+                    pubVocSubThemes(i, 2) = words(2)
+                    pubVocSubThemes(i, 3) = words(words.Length - 1)
+                    pubVocSubThemes(i, 4) = words(1)
 
-            End If
-            strLine = sr.ReadLine()
-        Loop
-        ' The number of sub-themes goes into (0, 0) as text, as initFlagInfo keeps its rows.
-        pubVocSubThemes(0, 0) = CStr(i)
-
-        sr.Close()
-        fs.Close()
+                End If
+                strLine = sr.ReadLine()
+            Loop
+            ' The number of sub-themes goes into (0, 0) as text, as initFlagInfo keeps its rows.
+            pubVocSubThemes(0, 0) = CStr(i)
+        Finally
+            sr.Close()
+            fs.Close()
+        End Try
 
         ' reset active dir for rtf files
         Directory.SetCurrentDirectory(Application.StartupPath)
