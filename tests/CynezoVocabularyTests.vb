@@ -61,6 +61,30 @@ Public Class CynezoVocabularyTests
     End Sub
 
     <Fact>
+    Public Sub ImportReachesWordsWithoutGermanWord()
+        StartCynezo()
+        Dim folder As String = TempFolder()
+        ' An English noun, with *** in the other columns as the converters write it
+        Dim children As String = String.Concat({"Ger", "Esp", "Eng", "Fra", "Spa", "Ita", "Por", "Dan", "Swe", "Gre", "Rus", "Pol", "Cro", "Syn", "Kon", "Any"}.Select(
+            Function(l) "<Nom" & l & ">" & If(l = "Eng", "tree", If(l = "Esp", "arbo", "***")) & "</Nom" & l & ">"))
+        File.WriteAllText(Path.Combine(folder, "voca.xml"), "<Esperanto><Nomen Nr=""1"" Niv=""A1"" Thm=""06"" Grp=""-"">" & children & "</Nomen></Esperanto>")
+        Dim named As String = pubVocabularyFile2
+        Dim language As String = pubLanguage(13)
+        pubVocabularyFile2 = Path.Combine(folder, "voca.xml")
+        Watch()
+        Assert.True(readVocabulary("addition"))
+        File.WriteAllLines(Path.Combine(folder, "any.txt"), {"#CynezoImportFile#", "xx Xlingvo", "Xlingvo", "1 Nom " & countVocNomen & " tree arba"})
+        Dim count As Long = importAnyFromTextFile(Path.Combine(folder, "any.txt"), 0)
+        Done()
+        pubVocabularyFile2 = named
+        pubLanguage(13) = language
+        Directory.Delete(folder, True)
+        Assert.Equal(1, count)
+        Assert.Equal("arba", pubVocabularyNom(countVocNomen)._AnyNomen)
+        Assert.Equal({"Start Run-Time Import"}, Titles)
+    End Sub
+
+    <Fact>
     Public Sub ExportWritesChaptersSectionsAndGroupTables()
         Dim folder As String = TempFolder()
         ImportGroups(folder)

@@ -198,9 +198,9 @@ Partial Module TranslateEsperanto
 
             Else
                 If importType = "Pro" Then
-                    ' Only the upper bound is checked, against the size held in element 1; the
-                    ' per-language count lives at element LangIndex.
-                    If importIndex <= pubSizePronomen(1) Then
+                    ' Only the upper bound is checked, against the entries loaded; the per-language
+                    ' count lives at element LangIndex.
+                    If importIndex <= countVocPronomen Then
                         ' Only an empty slot or one holding "***" or "###" takes the import; an
                         ' existing translation is kept and the line is not counted.
                         If pubVocabularyPro(CInt(importIndex))._AnyPronomen = "" Or pubVocabularyPro(CInt(importIndex))._AnyPronomen = "***" Or pubVocabularyPro(CInt(importIndex))._AnyPronomen = "###" Then
@@ -214,7 +214,7 @@ Partial Module TranslateEsperanto
                     End If
                     typeIndex = 12
                 ElseIf importType = "Nom" Then
-                    If importIndex <= pubSizeNomen(1) Then
+                    If importIndex <= countVocNomen Then
                         If pubVocabularyNom(CInt(importIndex))._AnyNomen = "" Or pubVocabularyNom(CInt(importIndex))._AnyNomen = "***" Or pubVocabularyNom(CInt(importIndex))._AnyNomen = "###" Then
                             pubVocabularyNom(CInt(importIndex))._AnyNomen = impAll
                             pubSizeNomen(LangIndex) = pubSizeNomen(LangIndex) + 1
@@ -226,7 +226,7 @@ Partial Module TranslateEsperanto
                     End If
                     typeIndex = 11
                 ElseIf importType = "Ver" Then
-                    If importIndex <= pubSizeVerb(1) Then
+                    If importIndex <= countVocVerb Then
                         If pubVocabularyVer(CInt(importIndex))._AnyVerb = "" Or pubVocabularyVer(CInt(importIndex))._AnyVerb = "***" Or pubVocabularyVer(CInt(importIndex))._AnyVerb = "###" Then
                             pubVocabularyVer(CInt(importIndex))._AnyVerb = impAll
                             pubSizeVerb(LangIndex) = pubSizeVerb(LangIndex) + 1
@@ -238,7 +238,7 @@ Partial Module TranslateEsperanto
                     End If
                     typeIndex = 20
                 ElseIf importType = "Adv" Then
-                    If importIndex <= pubSizeAdverb(1) Then
+                    If importIndex <= countVocAdverb Then
                         If pubVocabularyAdv(CInt(importIndex))._AnyAdverb = "" Or pubVocabularyAdv(CInt(importIndex))._AnyAdverb = "***" Or pubVocabularyAdv(CInt(importIndex))._AnyAdverb = "###" Then
                             pubVocabularyAdv(CInt(importIndex))._AnyAdverb = impAll
                             pubSizeAdverb(LangIndex) = pubSizeAdverb(LangIndex) + 1
@@ -250,7 +250,7 @@ Partial Module TranslateEsperanto
                     End If
                     typeIndex = 60
                 ElseIf importType = "Adj" Then
-                    If importIndex <= pubSizeAdjective(1) Then
+                    If importIndex <= countVocAdjective Then
                         If pubVocabularyAdj(CInt(importIndex))._AnyAdjective = "" Or pubVocabularyAdj(CInt(importIndex))._AnyAdjective = "***" Or pubVocabularyAdj(CInt(importIndex))._AnyAdjective = "###" Then
                             pubVocabularyAdj(CInt(importIndex))._AnyAdjective = impAll
                             pubSizeAdjective(LangIndex) = pubSizeAdjective(LangIndex) + 1
@@ -262,7 +262,7 @@ Partial Module TranslateEsperanto
                     End If
                     typeIndex = 40
                 ElseIf importType = "Pre" Then
-                    If importIndex <= pubSizePreposition(1) Then
+                    If importIndex <= countVocPreposition Then
                         If pubVocabularyPre(CInt(importIndex))._AnyPreposition = "" Or pubVocabularyPre(CInt(importIndex))._AnyPreposition = "***" Or pubVocabularyPre(CInt(importIndex))._AnyPreposition = "###" Then
                             pubVocabularyPre(CInt(importIndex))._AnyPreposition = impAll
                             pubSizePreposition(LangIndex) = pubSizePreposition(LangIndex) + 1
@@ -274,7 +274,7 @@ Partial Module TranslateEsperanto
                     End If
                     typeIndex = 50
                 ElseIf importType = "Par" Then
-                    If importIndex <= pubSizeParticle(1) Then
+                    If importIndex <= countVocParticle Then
                         If pubVocabularyPar(CInt(importIndex))._AnyParticle = "" Or pubVocabularyPar(CInt(importIndex))._AnyParticle = "***" Or pubVocabularyPar(CInt(importIndex))._AnyParticle = "###" Then
                             pubVocabularyPar(CInt(importIndex))._AnyParticle = impAll
                             pubSizeParticle(LangIndex) = pubSizeParticle(LangIndex) + 1
@@ -286,7 +286,7 @@ Partial Module TranslateEsperanto
                     End If
                     typeIndex = 70
                 ElseIf importType = "Jun" Then
-                    If importIndex <= pubSizeJunction(1) Then
+                    If importIndex <= countVocJunction Then
                         If pubVocabularyJun(CInt(importIndex))._AnyJunction = "" Or pubVocabularyJun(CInt(importIndex))._AnyJunction = "***" Or pubVocabularyJun(CInt(importIndex))._AnyJunction = "###" Then
                             pubVocabularyJun(CInt(importIndex))._AnyJunction = impAll
                             pubSizeJunction(LangIndex) = pubSizeJunction(LangIndex) + 1
@@ -298,7 +298,7 @@ Partial Module TranslateEsperanto
                     End If
                     typeIndex = 80
                 ElseIf importType = "Exp" Then
-                    If importIndex <= pubSizeExpression(1) Then
+                    If importIndex <= countVocExpression Then
                         If pubVocabularyExp(CInt(importIndex))._AnyExpression = "" Or pubVocabularyExp(CInt(importIndex))._AnyExpression = "***" Or pubVocabularyExp(CInt(importIndex))._AnyExpression = "###" Then
                             pubVocabularyExp(CInt(importIndex))._AnyExpression = impAll
                             pubSizeExpression(LangIndex) = pubSizeExpression(LangIndex) + 1
