@@ -61,6 +61,30 @@ Public Class CynezoVocabularyTests
     End Sub
 
     <Fact>
+    Public Sub ImportReachesWordsWithoutGermanWord()
+        StartCynezo()
+        Dim folder As String = TempFolder()
+        ' An English noun, with *** in the other columns as the converters write it
+        Dim children As String = String.Concat({"Ger", "Esp", "Eng", "Fra", "Spa", "Ita", "Por", "Dan", "Swe", "Gre", "Rus", "Pol", "Cro", "Syn", "Kon", "Any"}.Select(
+            Function(l) "<Nom" & l & ">" & If(l = "Eng", "tree", If(l = "Esp", "arbo", "***")) & "</Nom" & l & ">"))
+        File.WriteAllText(Path.Combine(folder, "voca.xml"), "<Esperanto><Nomen Nr=""1"" Niv=""A1"" Thm=""06"" Grp=""-"">" & children & "</Nomen></Esperanto>")
+        Dim named As String = pubVocabularyFile2
+        Dim language As String = pubLanguage(13)
+        pubVocabularyFile2 = Path.Combine(folder, "voca.xml")
+        Watch()
+        Assert.True(readVocabulary("addition"))
+        File.WriteAllLines(Path.Combine(folder, "any.txt"), {"#CynezoImportFile#", "xx Xlingvo", "Xlingvo", "1 Nom " & countVocNomen & " tree arba"})
+        Dim count As Long = importAnyFromTextFile(Path.Combine(folder, "any.txt"), 0)
+        Done()
+        pubVocabularyFile2 = named
+        pubLanguage(13) = language
+        Directory.Delete(folder, True)
+        Assert.Equal(1, count)
+        Assert.Equal("arba", pubVocabularyNom(countVocNomen)._AnyNomen)
+        Assert.Equal({"Start Run-Time Import"}, Titles)
+    End Sub
+
+    <Fact>
     Public Sub ExportWritesChaptersSectionsAndGroupTables()
         Dim folder As String = TempFolder()
         ImportGroups(folder)
@@ -71,6 +95,7 @@ Public Class CynezoVocabularyTests
         Assert.Equal(1, book._Tables(0))
         Assert.Equal(2, book._Words(0))
         Assert.Contains("\documentclass[11pt,twoside]{report}", tex)
+        Assert.Contains("\usepackage[german]{babel}", tex)
         Assert.Contains("\chapter{Tiere}", tex)
         Assert.Contains("\section{Gy\H{o}r, \H{O}rs\'{e}g, \c{G}ipka, Jel\'{g}ava}", tex)
         Assert.Contains(" Haustiere f\""ur Kinder", tex)
@@ -92,6 +117,7 @@ Public Class CynezoVocabularyTests
         Assert.Equal({2L, 2L, 0L, 0L}, book._Words)
         ' Every file holds every chapter and section; a group's table goes to the file of its level.
         For part As Integer = 1 To 3
+            Assert.Contains("\usepackage[english]{babel}", tex(part))
             Assert.Contains("\chapter{Animals}", tex(part))
             Assert.Contains("\section{Pets}", tex(part))
         Next
@@ -100,6 +126,27 @@ Public Class CynezoVocabularyTests
         Assert.Contains("Hund & dog \\", tex(1))
         Assert.DoesNotContain("\begin{tabular}", tex(2) & tex(3))
         Directory.Delete(folder, True)
+    End Sub
+
+    <Fact>
+    Public Sub ExportsWithGreekAndRussianLoadBothInBabel()
+        Dim folder As String = TempFolder()
+        ImportGroups(folder)
+        pubVocabularyNom(1)._GreNomen = "σκύλος" : pubVocabularyNom(1)._RusNomen = "собака"
+        pubVocabularyNom(2)._GreNomen = "γάτα" : pubVocabularyNom(2)._RusNomen = "кошка"
+        Try
+            ' German first column, Greek and Russian columns
+            Assert.Equal(2L, exportGroupsBySubthemes(Path.Combine(folder, "groups.tex"), 1, 1, 1, 9, 10, 1)._Words(0))
+            Dim tex As String = File.ReadAllText(Path.Combine(folder, "groups.tex"))
+            Assert.Contains("\usepackage[greek,russian,german]{babel}", tex)
+            Assert.Contains("Hund & \foreignlanguage{greek}{sk'uloc} & \foreignlanguage{russian}{sobaka} \\", tex)
+            Assert.Equal(2L, exportGroupsBySubthemesTwoParts(Path.Combine(folder, "book.tex"), 1, 2, 1, 10, 9, 1)._Words(0))
+            Assert.Contains("\usepackage[greek,russian,english]{babel}", File.ReadAllText(Path.Combine(folder, "book1.tex")))
+        Finally
+            pubVocabularyNom(1)._GreNomen = "***" : pubVocabularyNom(1)._RusNomen = "***"
+            pubVocabularyNom(2)._GreNomen = "***" : pubVocabularyNom(2)._RusNomen = "***"
+            Directory.Delete(folder, True)
+        End Try
     End Sub
 
 End Class
