@@ -164,12 +164,12 @@ Partial Module TranslateEsperanto
         ' Only precomposed letters are matched. A base letter followed by a combining accent keeps
         ' its letter, and the accent is written as "?".
         line = Replace(line, "ā", "\={a}").Replace("ă", "\u{a}").Replace("ą", "\c{a}").Replace("ć", "\'{c}").Replace("ĉ", "\^{c}").Replace("ċ", "\.{c}").Replace("č", "\v{c}")
-        line = Replace(line, "ď", "\'{d}").Replace("đ", "\={d}").Replace("ē", "\={e}").Replace("ĕ", "\u{e}").Replace("ė", "\.{e}").Replace("ę", "\c{e}").Replace("ě", "\v{e}")
+        line = Replace(line, "ď", "\v{d}").Replace("đ", "\={d}").Replace("ē", "\={e}").Replace("ĕ", "\u{e}").Replace("ė", "\.{e}").Replace("ę", "\c{e}").Replace("ě", "\v{e}")
         line = Replace(line, "ĝ", "\^{g}").Replace("ğ", "\u{g}").Replace("ġ", "\.{g}").Replace("ģ", "\'{g}").Replace("ĥ", "\^{h}").Replace("ħ", "\={h}")
         line = Replace(line, "ĩ", "\~{i}").Replace("ī", "\={i}").Replace("ĭ", "\u{i}").Replace("į", "\c{i}").Replace("ı", "{\i}").Replace("ĵ", "\^{j}").Replace("ķ", "\c{k}")
         line = Replace(line, "ĺ", "\'{l}").Replace("ļ", "\c{l}").Replace("ł", "{\l}").Replace("ń", "\'{n}").Replace("ņ", "\c{n}").Replace("ň", "\v{n}")
         line = Replace(line, "ō", "\={o}").Replace("ŏ", "\u{o}").Replace("ő", "\H{o}").Replace("ŕ", "\'{r}").Replace("ŗ", "\c{r}").Replace("ř", "\v{r}")
-        line = Replace(line, "ś", "\'{s}").Replace("ŝ", "\^{s}").Replace("ş", "\c{s}").Replace("ș", "\c{s}").Replace("š", "\v{s}").Replace("ţ", "\c{t}").Replace("ț", "\c{t}").Replace("ť", "\'{t}").Replace("ŧ", "\={t}")
+        line = Replace(line, "ś", "\'{s}").Replace("ŝ", "\^{s}").Replace("ş", "\c{s}").Replace("ș", "\c{s}").Replace("š", "\v{s}").Replace("ţ", "\c{t}").Replace("ț", "\c{t}").Replace("ť", "\v{t}").Replace("ŧ", "\={t}")
         line = Replace(line, "ũ", "\~{u}").Replace("ū", "\={u}").Replace("ŭ", "\u{u}").Replace("ů", "\r{u}").Replace("ű", "\H{u}").Replace("ų", "\c{u}")
         line = Replace(line, "ŵ", "\^{w}").Replace("ŷ", "\^{y}").Replace("ź", "\'{z}").Replace("ż", "\.{z}").Replace("ž", "\v{z}")
         line = Replace(line, "Ā", "\={A}").Replace("Ă", "\u{A}").Replace("Ą", "\c{A}").Replace("Ć", "\'{C}").Replace("Ĉ", "\^{C}").Replace("Ċ", "\.{C}").Replace("Č", "\v{C}")
@@ -178,7 +178,7 @@ Partial Module TranslateEsperanto
         line = Replace(line, "Ĩ", "\~{I}").Replace("Ī", "\={I}").Replace("Ĭ", "\u{I}").Replace("Į", "\c{I}").Replace("İ", "\.{I}").Replace("Ĵ", "\^{J}").Replace("Ķ", "\c{K}")
         line = Replace(line, "Ĺ", "\'{L}").Replace("Ļ", "\c{L}").Replace("Ľ", "\v{L}").Replace("Ŀ", "\.{L}").Replace("Ł", "{\L}").Replace("Ń", "\'{N}").Replace("Ņ", "\c{N}").Replace("Ň", "\v{N}")
         line = Replace(line, "Ō", "\={O}").Replace("Ŏ", "\u{O}").Replace("Ő", "\H{O}").Replace("Ŕ", "\'{R}").Replace("Ŗ", "\c{R}").Replace("Ř", "\v{R}")
-        line = Replace(line, "Ś", "\'{S}").Replace("Ŝ", "\^{S}").Replace("Ş", "\c{S}").Replace("Ș", "\c{S}").Replace("Š", "\v{S}").Replace("Ţ", "\c{T}").Replace("Ț", "\c{T}").Replace("Ť", "\'{T}").Replace("Ŧ", "\={T}")
+        line = Replace(line, "Ś", "\'{S}").Replace("Ŝ", "\^{S}").Replace("Ş", "\c{S}").Replace("Ș", "\c{S}").Replace("Š", "\v{S}").Replace("Ţ", "\c{T}").Replace("Ț", "\c{T}").Replace("Ť", "\v{T}").Replace("Ŧ", "\={T}")
         line = Replace(line, "Ũ", "\~{U}").Replace("Ū", "\={U}").Replace("Ŭ", "\u{U}").Replace("Ů", "\r{U}").Replace("Ű", "\H{U}").Replace("Ų", "\c{U}")
         line = Replace(line, "Ŵ", "\^{W}").Replace("Ŷ", "\^{Y}").Replace("Ź", "\'{Z}").Replace("Ż", "\.{Z}").Replace("Ž", "\v{Z}")
 
