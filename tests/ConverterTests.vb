@@ -143,20 +143,25 @@ Public Class ConverterTests
     End Sub
 
     ' Level E is counted anew on each run, area D holds topic 26, and 5-character E codes, alone
-    ' or two in a line, join their group while another group exists.
+    ' or two in a line, join their group while another group exists. Each code of a line joins
+    ' or makes its own group; a group line may hold "*" in its name and "#" in its link; a "<" or
+    ' "[" left open runs to the end of the line.
     <Fact>
-    Public Sub List2Voca_MendedCountsAndECode()
+    Public Sub List2Voca_MendedCountsGroupsAndBrackets()
         Using form As New ConvList2Voca.FormConvert()
             form.Show()
             Dim folder As String = ""
             For run As Integer = 1 To 2
                 folder = Start(form, form.ButtonStart, List002(
-                    "Gp:F012#Farben#26*-", "Set Nv:EX", "Exp ins Blaue {26} <E0001>", "Exp aufs Geratewohl <E0001>", "Set Off", "Exp querfeldein <E0001 E0002>"))
+                    "Gp:F012#Farben#26*-", "Gp:F013#Farben*Töne#07*F#1", "Set Nv:EX", "Exp ins Blaue {26} <E0001>", "Exp aufs Geratewohl <E0001>", "Set Off",
+                    "Exp querfeldein <E0001 E0002>", "Nom Farbe <F013", "Adj rot <F030 F031> [red", "Adj blau <F031>"))
             Next
             Dim xml As String = File.ReadAllText(Path.Combine(folder, "VocaAutoGen.xml"))
             Assert.Contains("EX/technical     00002", xml)
             Assert.Contains("D/Allgemeine und Strukturelle Begriffe 00001 / 001", xml)
-            Assert.Equal("Exp00001 Exp00002 Exp00003", Members(Load(folder, "VocaAutoGen.xml"), "E0001"))
+            Assert.Contains("Nr=""F013"" Tp=""Field"" Nm=""Farben*Töne"" Th=""07"" Lk=""F#1""", xml)
+            Dim doc As XmlDocument = Load(folder, "VocaAutoGen.xml")
+            Assert.Equal("Exp00001 Exp00002 Exp00003|Exp00003|Nom00041|Adj00001 Adj00002|red", Members(doc, "E0001") & "|" & Members(doc, "E0002") & "|" & Members(doc, "F013") & "|" & Members(doc, "F031") & "|" & Text(doc, "AdjKon", 0))
         End Using
     End Sub
 
@@ -185,20 +190,25 @@ Public Class ConverterTests
     End Sub
 
     <Fact>
-    Public Sub Cooc2Voca_MendedCountsAndECode()
+    Public Sub Cooc2Voca_MendedCountsGroupsAndBrackets()
         Using form As New ConvCooc2Voca.FormConvert()
             form.Show()
             Dim folder As String = ""
             For run As Integer = 1 To 2
-                folder = Start(form, form.ButtonStart, List003("Gp:F012#Farben#26*-", "Set Nv:EX",
+                folder = Start(form, form.ButtonStart, List003("Gp:F012#Farben#26*-", "Gp:F013#Farben*Töne#07*F#1", "Set Nv:EX",
                     "Exp" & vbTab & "Exp" & vbTab & "1" & vbTab & "ins Blaue" & vbTab & "into the blue" & vbTab & "{26}" & vbTab & "<E0001>",
                     "Exp" & vbTab & "Exp" & vbTab & "2" & vbTab & "aufs Geratewohl" & vbTab & "at random" & vbTab & "<E0001>", "Set Off",
-                    "Exp" & vbTab & "Exp" & vbTab & "3" & vbTab & "querfeldein" & vbTab & "across country" & vbTab & "<E0001 E0002>"))
+                    "Exp" & vbTab & "Exp" & vbTab & "3" & vbTab & "querfeldein" & vbTab & "across country" & vbTab & "<E0001 E0002>",
+                    "Nom" & vbTab & "Nom" & vbTab & "121" & vbTab & "Farbe" & vbTab & "colour" & vbTab & "<F013",
+                    "Adj" & vbTab & "Adj" & vbTab & "1" & vbTab & "rot" & vbTab & "red" & vbTab & "<F030 F031>",
+                    "Adj" & vbTab & "Adj" & vbTab & "2" & vbTab & "blau" & vbTab & "blue" & vbTab & "<F031>"))
             Next
             Dim xml As String = File.ReadAllText(Path.Combine(folder, "VocaAutoGen.xml"))
             Assert.Contains("EX/technical     00002", xml)
             Assert.Contains("D/Allgemeine und Strukturelle Begriffe 00001 / 001", xml)
-            Assert.Equal("Exp00001 Exp00002 Exp00003", Members(Load(folder, "VocaAutoGen.xml"), "E0001"))
+            Assert.Contains("Nr=""F013"" Tp=""Field"" Nm=""Farben*Töne"" Th=""07"" Lk=""F#1""", xml)
+            Dim doc As XmlDocument = Load(folder, "VocaAutoGen.xml")
+            Assert.Equal("Exp00001 Exp00002 Exp00003|Exp00003|Nom00121|Adj00001 Adj00002", Members(doc, "E0001") & "|" & Members(doc, "E0002") & "|" & Members(doc, "F013") & "|" & Members(doc, "F031"))
         End Using
     End Sub
 

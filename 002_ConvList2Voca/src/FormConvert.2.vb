@@ -108,12 +108,16 @@ Partial Public Class FormConvert
                 p5 = cline.IndexOf("{")        'Themaposition abspeichern
                 p6 = cline.IndexOf("<")        'Gruppenzugehörigkeit abspeichern
                 p8 = cline.IndexOf(")")        'Stufenende  abspeichern
-                p9 = cline.IndexOf("]")        'Englischende  abspeichern
+                p9 = cline.IndexOf("]", p3 + 1)   'Englischende  abspeichern
                 p10 = cline.LastIndexOf("]")   'Ende der Wortsynonyme  abspeichern
+                ' A "[" or "<" left open runs to the end of the line.
+                If p9 = -1 Then p9 = cline.Length
+                If p10 < p4 Then p10 = cline.Length
                 nn = cline.IndexOf("}")        'Wortende (evtl. vor Klammer)
                 Dim n3, n6 As Integer
                 Dim c6 As String
-                n6 = cline.IndexOf(">")         '(nn und n6 kontrolliert auf Länge)
+                n6 = cline.IndexOf(">", p6 + 1)         '(nn und n6 kontrolliert auf Länge)
+                If n6 = -1 Then n6 = cline.Length
                 'Textlänge anpassen 
                 If p2 > 0 Then
                     ' A position of -1 means the bracket is absent; 0 cannot occur because the
@@ -179,7 +183,7 @@ Partial Public Class FormConvert
                 'Gruppe                                                             Index unter groupline()
                 If p6 > 0 Then                     'Gruppen-Info vorhanden <ABCD..>   01000012345
                     ' c6 is trimmed, but n3 counts the untrimmed characters between the first "<"
-                    ' and the first ">", so spaces count toward the length.
+                    ' and the ">" after it, so spaces count toward the length.
                     c6 = cline.Substring(p6 + 1, (n6 - 1) - (p6 + 1) + 1).Trim     '       GGGG
                     n3 = n6 - p6 - 1                                               'ApBpCpDp
                     ' Accepted lengths are 4, 9, 14, and so on (four-character IDs with one
@@ -586,8 +590,8 @@ Partial Public Class FormConvert
     End Sub
 
     ''' <summary>
-    ''' Looks each four-character ID of grpID up in groupAll and either adds the word to the
-    ''' matching groups or, when none matches, creates one group whose ID is the whole grpID string.
+    ''' Looks the ID up in groupAll and either adds the word to the matching group or, when none
+    ''' matches, creates a group with that ID. A grpID of several IDs is taken one ID at a time.
     ''' </summary>
     Private Sub checkgroup(ByVal grpID As String, ByVal wtype As String, ByVal index As Long)
         Dim i As Int32
@@ -603,6 +607,13 @@ Partial Public Class FormConvert
         gcnt = CInt(Math.Floor(grpID.Length / (width + 1)))
         ' The cap of 10 keeps i within idx(0) to idx(10).
         If gcnt > 10 Then gcnt = 10
+        ' Each of several IDs joins its own group or makes a new one.
+        If gcnt > 0 Then
+            For i = 0 To gcnt
+                checkgroup(grpID.Substring(i * (width + 1), width), wtype, index)
+            Next
+            Exit Sub
+        End If
         'check if group existing
         For i = 0 To gcnt
             ' Exit For stops at the first matching group for each segment.

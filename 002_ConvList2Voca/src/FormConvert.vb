@@ -314,8 +314,9 @@ Partial Public Class FormConvert
         If (cline.StartsWith("Gp:")) Then
             gindex = gindex + 1
             gfirst = cline.IndexOf("#")
-            glast = cline.LastIndexOf("#")
-            gast = cline.IndexOf("*")
+            gast = cline.LastIndexOf("*")
+            glast = If(gast = -1, cline.LastIndexOf("#"), cline.LastIndexOf("#", gast))
+            gast = cline.IndexOf("*", glast + 1)
             If (gfirst = -1 Or glast = -1) Then
                 MsgBox(cline & " enthält zuwenige Trenner (#)!", MsgBoxStyle.Critical, "Missing Separators")
                 Return 0
@@ -330,8 +331,9 @@ Partial Public Class FormConvert
             End If
 
             ' The group line format is "Gp:<id>#<name>#<theme>*<link>", so "Gp:F12#Colours#03*x"
-            ' gives id "F12", name "Colours", theme "03" and link "x". The "*" must come after the
-            ' last "#", or the length passed to Substring is negative and it throws.
+            ' gives id "F12", name "Colours", theme "03" and link "x". The theme lies between the
+            ' last "#" before the last "*" and the first "*" after that "#", so the name may hold
+            ' "#" and "*" and the link "#" or "*".
             gid = cline.Substring(3, gfirst - 3)
             gname = cline.Substring(gfirst + 1, glast - gfirst - 1)
             gtheme = cline.Substring(glast + 1, gast - glast - 1)

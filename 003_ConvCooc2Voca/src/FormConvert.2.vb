@@ -189,11 +189,12 @@ Partial Public Class FormConvert
         If (cline.StartsWith("Gp:")) Then
             result = result + 1
             ' For example, 'Gp:F12#Colours#03*abc' gives ID 'F12', name 'Colours', theme '03' and
-            ' link 'abc'. Any middle '#' stays in the name. The '*' must follow the last '#',
-            ' otherwise the theme length turns negative and Substring throws.
+            ' link 'abc'. The theme lies between the last '#' before the last '*' and the first '*'
+            ' after that '#', so the name may hold '#' and '*' and the link '#' or '*'.
             posGrp1 = cline.IndexOf("#")
-            posGrp2 = cline.LastIndexOf("#")
-            posDeim = cline.IndexOf("*")
+            posDeim = cline.LastIndexOf("*")
+            posGrp2 = If(posDeim = -1, cline.LastIndexOf("#"), cline.LastIndexOf("#", posDeim))
+            posDeim = cline.IndexOf("*", posGrp2 + 1)
             If (posGrp1 = -1 Or posGrp2 = -1) Then
                 MsgBox(cline + " enthält zuwenige Trenner (#)!", MsgBoxStyle.Critical, "Missing Separators")
                 Return 0

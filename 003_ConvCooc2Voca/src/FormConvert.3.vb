@@ -95,7 +95,9 @@ Partial Public Class FormConvert
                 rbra = cline.IndexOf("]")                         ']
                 rcur = cline.LastIndexOf("]")
                 rcur = cline.IndexOf("}")                         '}
-                rang = cline.IndexOf(">")                         '>
+                rang = cline.IndexOf(">", lang + 1)               '>
+                ' A "<" left open runs to the end of the line.
+                If rang = -1 Then rang = cline.Length
                 '3 defining procedure for level and theme code 
                 If setactive Then
                     ' Without an active setting the values "--" and "00" match none of the level
@@ -137,14 +139,12 @@ Partial Public Class FormConvert
                 End If
 
                 If lang > 0 Then
-                    ' Unless a ">" follows the first "<", the length here is negative and
-                    ' Substring raises an exception.
                     templine = cline.Substring(lang + 1, rang - 1 - (lang + 1) + 1).Trim
                     wlc = rang - lang - 1
                     ' In VB And binds tighter than Or. So this accepts: exactly 4 characters; 4
                     ' plus a multiple of 5 (e.g. "F233 K100" is 9); 5 characters only when the
                     ' code starts with "E"; or 5 plus a multiple of 6 (e.g. 11). wlc counts the
-                    ' untrimmed characters between "<" and the first ">".
+                    ' untrimmed characters between "<" and the ">" after it.
                     If wlc = 4 Or wlc > 4 And ((wlc - 4) Mod 5 = 0) Or templine.StartsWith("E") And wlc = 5 Or wlc > 5 And ((wlc - 5) Mod 6 = 0) Then
                         wordinfo(7) = cline.Substring(lang + 1, rang - 1 - (lang + 1) + 1).Trim
                     Else
@@ -600,7 +600,8 @@ Partial Public Class FormConvert
     End Sub
 
     ''' <summary>
-    ''' grpID holds 4-character codes separated by one character, so code i starts at i * 5.
+    ''' grpID holds 4-character codes separated by one character, so code i starts at i * 5. Each
+    ''' of several codes is taken on its own.
     ''' </summary>
     Private Sub checkgroup(grpID As String, wtype As String, index As Long)
 
@@ -626,6 +627,13 @@ Partial Public Class FormConvert
             grpcnt = 10
 
         End If
+        ' Each of several codes joins its own group or makes a new one.
+        If grpcnt > 0 Then
+            For i = 0 To grpcnt
+                checkgroup(grpID.Substring(i * (width + 1), width), wtype, index)
+            Next
+            Exit Sub
+        End If
 
         For i = 0 To grpcnt
 
@@ -643,8 +651,7 @@ Partial Public Class FormConvert
             Next
         Next
 
-        ' A new group is made only when none of the codes exists yet. It stores the whole grpID as
-        ' its ID, not a single 4-character code.
+        ' A new group is made when the code does not exist yet; it stores the code as its ID.
         If Not grpfnd Then                                              'variable grpfnd is false --> new group
 
             newgrp = New grouptype                                      'set new temporary grouptype
