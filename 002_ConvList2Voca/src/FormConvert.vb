@@ -183,36 +183,38 @@ Partial Public Class FormConvert
         ' Without a byte order mark the file is read as UTF-16 little-endian. A file in another
         ' encoding without a BOM is read as garbage.
         UnicodeReader = New StreamReader(UnicodeStream, System.Text.Encoding.Unicode)
-        Do Until UnicodeReader.EndOfStream
-            wgline = UnicodeReader.ReadLine()
-            ' Lines are treated as counter headers until nine of them have matched a marker, and
-            ' only after that as word or group lines. A header line that matches no marker is
-            ' skipped without a message. A repeated header still counts toward the nine.
-            If (cdone < 9) Then
-                wordCountFromProfile = checkcounters(wgline, wordMarkers, wordCountFromProfile)
-            Else
-                groupinfo = getgroupinfo(wgline, wordMarkers)
-
-                wordArray = checkword(wgline, wordMarkers)
-                ' "none" and "Setting" are marker values returned by checkword. Setting lines are
-                ' neither registered nor reported.
-                If ((wordArray(0) <> "none") And (wordArray(0) <> "Setting")) Then
-                    registerword(wordArray, wordMarkers)
+        Try
+            Do Until UnicodeReader.EndOfStream
+                wgline = UnicodeReader.ReadLine()
+                ' Lines are treated as counter headers until nine of them have matched a marker, and
+                ' only after that as word or group lines. A header line that matches no marker is
+                ' skipped without a message. A repeated header still counts toward the nine.
+                If (cdone < 9) Then
+                    wordCountFromProfile = checkcounters(wgline, wordMarkers, wordCountFromProfile)
                 Else
-                    If (wordArray(0) = "Setting") Then
+                    groupinfo = getgroupinfo(wgline, wordMarkers)
+
+                    wordArray = checkword(wgline, wordMarkers)
+                    ' "none" and "Setting" are marker values returned by checkword. Setting lines are
+                    ' neither registered nor reported.
+                    If ((wordArray(0) <> "none") And (wordArray(0) <> "Setting")) Then
+                        registerword(wordArray, wordMarkers)
                     Else
-                        ' Separator lines ("---") and group lines ("Gp:") never parse as words, so
-                        ' they are excluded from the warning.
-                        If ((cdone = 9) And (Not wgline.Contains("---")) And (Not wgline.Contains("Gp:"))) Then
-                            MsgBox(wgline, MsgBoxStyle.Exclamation, "No parsing!")
+                        If (wordArray(0) = "Setting") Then
+                        Else
+                            ' Separator lines ("---") and group lines ("Gp:") never parse as words, so
+                            ' they are excluded from the warning.
+                            If ((cdone = 9) And (Not wgline.Contains("---")) And (Not wgline.Contains("Gp:"))) Then
+                                MsgBox(wgline, MsgBoxStyle.Exclamation, "No parsing!")
+                            End If
                         End If
                     End If
                 End If
-            End If
-        Loop
-
-        UnicodeReader.Close()
-        UnicodeStream.Close()
+            Loop
+        Finally
+            UnicodeReader.Close()
+            UnicodeStream.Close()
+        End Try
 
         TextBoxResult.Text = "Import"
         ' All work runs on the UI thread, so DoEvents is needed for the status text to repaint

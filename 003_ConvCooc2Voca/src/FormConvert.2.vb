@@ -35,35 +35,38 @@ Partial Public Class FormConvert
         fstream = New FileStream(UnicodeFile, FileMode.Open, FileAccess.Read)
         strreader = New StreamReader(fstream, System.Text.Encoding.Unicode)
 
-        Do While Not strreader.EndOfStream
-            cline = strreader.ReadLine()
-            ' Only lines starting with a marker and '#' raise cdone, so other header lines are
-            ' skipped. A repeated marker also counts toward the ten and overwrites its earlier
-            ' value.
-            If (Me.cdone < 10) Then
-                counter = checkcounters(cline, marker, counter)
-            Else
-                ' Group lines also pass through checkword. Their 'Gp:' text keeps them out of the
-                ' warning below.
-                namegroup = getgroupinfo(cline, marker)
-                parts = checkword(cline, marker)
-                ' 'none' means no word was found. 'Setting' lines are passed over silently.
-                If parts(0) <> "none" And parts(0) <> "Setting" Then
-                    registerword(parts, marker)
+        Try
+            Do While Not strreader.EndOfStream
+                cline = strreader.ReadLine()
+                ' Only lines starting with a marker and '#' raise cdone, so other header lines are
+                ' skipped. A repeated marker also counts toward the ten and overwrites its earlier
+                ' value.
+                If (Me.cdone < 10) Then
+                    counter = checkcounters(cline, marker, counter)
                 Else
-                    If (parts(0) = "Setting") Then
+                    ' Group lines also pass through checkword. Their 'Gp:' text keeps them out of the
+                    ' warning below.
+                    namegroup = getgroupinfo(cline, marker)
+                    parts = checkword(cline, marker)
+                    ' 'none' means no word was found. 'Setting' lines are passed over silently.
+                    If parts(0) <> "none" And parts(0) <> "Setting" Then
+                        registerword(parts, marker)
                     Else
-                        ' Each unparsed line opens its own modal box, so a file with many such
-                        ' lines needs one click per line.
-                        If ((Me.cdone = 10) And Not (cline.Contains("---")) And Not (cline.Contains("Gp:"))) Then
-                            MsgBox(cline, MsgBoxStyle.Exclamation, "No parsing!")
+                        If (parts(0) = "Setting") Then
+                        Else
+                            ' Each unparsed line opens its own modal box, so a file with many such
+                            ' lines needs one click per line.
+                            If ((Me.cdone = 10) And Not (cline.Contains("---")) And Not (cline.Contains("Gp:"))) Then
+                                MsgBox(cline, MsgBoxStyle.Exclamation, "No parsing!")
+                            End If
                         End If
                     End If
                 End If
-            End If
-        Loop
-        strreader.Close()
-        fstream.Close()
+            Loop
+        Finally
+            strreader.Close()
+            fstream.Close()
+        End Try
 
         ' DoEvents lets the text box repaint while the whole conversion runs on the UI thread.
         Me.TextBoxResult.Text = "Import"
