@@ -35,35 +35,38 @@ Partial Public Class FormConvert
         fstream = New FileStream(UnicodeFile, FileMode.Open, FileAccess.Read)
         strreader = New StreamReader(fstream, System.Text.Encoding.Unicode)
 
-        Do While Not strreader.EndOfStream
-            cline = strreader.ReadLine()
-            ' Only lines starting with a marker and '#' raise cdone, so other header lines are
-            ' skipped. A repeated marker also counts toward the ten and overwrites its earlier
-            ' value.
-            If (Me.cdone < 10) Then
-                counter = checkcounters(cline, marker, counter)
-            Else
-                ' Group lines also pass through checkword. Their 'Gp:' text keeps them out of the
-                ' warning below.
-                namegroup = getgroupinfo(cline, marker)
-                parts = checkword(cline, marker)
-                ' 'none' means no word was found. 'Setting' lines are passed over silently.
-                If parts(0) <> "none" And parts(0) <> "Setting" Then
-                    registerword(parts, marker)
+        Try
+            Do While Not strreader.EndOfStream
+                cline = strreader.ReadLine()
+                ' Only lines starting with a marker and '#' raise cdone, so other header lines are
+                ' skipped. A repeated marker also counts toward the ten and overwrites its earlier
+                ' value.
+                If (Me.cdone < 10) Then
+                    counter = checkcounters(cline, marker, counter)
                 Else
-                    If (parts(0) = "Setting") Then
+                    ' Group lines also pass through checkword. Their 'Gp:' text keeps them out of the
+                    ' warning below.
+                    namegroup = getgroupinfo(cline, marker)
+                    parts = checkword(cline, marker)
+                    ' 'none' means no word was found. 'Setting' lines are passed over silently.
+                    If parts(0) <> "none" And parts(0) <> "Setting" Then
+                        registerword(parts, marker)
                     Else
-                        ' Each unparsed line opens its own modal box, so a file with many such
-                        ' lines needs one click per line.
-                        If ((Me.cdone = 10) And Not (cline.Contains("---")) And Not (cline.Contains("Gp:"))) Then
-                            MsgBox(cline, MsgBoxStyle.Exclamation, "No parsing!")
+                        If (parts(0) = "Setting") Then
+                        Else
+                            ' Each unparsed line opens its own modal box, so a file with many such
+                            ' lines needs one click per line.
+                            If ((Me.cdone = 10) And Not (cline.Contains("---")) And Not (cline.Contains("Gp:"))) Then
+                                MsgBox(cline, MsgBoxStyle.Exclamation, "No parsing!")
+                            End If
                         End If
                     End If
                 End If
-            End If
-        Loop
-        strreader.Close()
-        fstream.Close()
+            Loop
+        Finally
+            strreader.Close()
+            fstream.Close()
+        End Try
 
         ' DoEvents lets the text box repaint while the whole conversion runs on the UI thread.
         Me.TextBoxResult.Text = "Import"
@@ -189,11 +192,12 @@ Partial Public Class FormConvert
         If (cline.StartsWith("Gp:")) Then
             result = result + 1
             ' For example, 'Gp:F12#Colours#03*abc' gives ID 'F12', name 'Colours', theme '03' and
-            ' link 'abc'. Any middle '#' stays in the name. The '*' must follow the last '#',
-            ' otherwise the theme length turns negative and Substring throws.
+            ' link 'abc'. The theme lies between the last '#' before the last '*' and the first '*'
+            ' after that '#', so the name may hold '#' and '*' and the link '#' or '*'.
             posGrp1 = cline.IndexOf("#")
-            posGrp2 = cline.LastIndexOf("#")
-            posDeim = cline.IndexOf("*")
+            posDeim = cline.LastIndexOf("*")
+            posGrp2 = If(posDeim = -1, cline.LastIndexOf("#"), cline.LastIndexOf("#", posDeim))
+            posDeim = cline.IndexOf("*", posGrp2 + 1)
             If (posGrp1 = -1 Or posGrp2 = -1) Then
                 MsgBox(cline + " enthält zuwenige Trenner (#)!", MsgBoxStyle.Critical, "Missing Separators")
                 Return 0
