@@ -19,7 +19,6 @@ Partial Public Class FormConvert
         Dim strreader As StreamReader
         Dim cline As String
         Dim parts() As String = {"", "", "", "", "", "", "", "", "", ""}
-        Dim namegroup As String = "--"
         Dim ergvocab As Integer
         Dim ergLink As Integer
 
@@ -46,7 +45,7 @@ Partial Public Class FormConvert
                 Else
                     ' Group lines also pass through checkword. Their 'Gp:' text keeps them out of the
                     ' warning below.
-                    namegroup = getgroupinfo(cline, marker)
+                    getgroupinfo(cline, marker)
                     parts = checkword(cline, marker)
                     ' 'none' means no word was found. 'Setting' lines are passed over silently.
                     If parts(0) <> "none" And parts(0) <> "Setting" Then
@@ -104,8 +103,8 @@ Partial Public Class FormConvert
         Me.createwords(counter, ergvocab)
         Me.creategroups(0)
         ' False overwrites an existing file instead of appending to it.
-        Using csvWriter As New System.IO.StreamWriter(outfilename, False, System.Text.Encoding.Unicode)
-            vocaDOM.Save(csvWriter)
+        Using writer As New System.IO.StreamWriter(outfilename, False, System.Text.Encoding.Unicode)
+            vocaDOM.Save(writer)
         End Using
 
         ' Root Element.
@@ -126,8 +125,8 @@ Partial Public Class FormConvert
             ergLink = -1
         End If
         Me.createlinks(counter, ergLink)
-        Using csvWriter As New System.IO.StreamWriter(outlinkname, False, System.Text.Encoding.Unicode)
-            linkDOM.Save(csvWriter)
+        Using writer As New System.IO.StreamWriter(outlinkname, False, System.Text.Encoding.Unicode)
+            linkDOM.Save(writer)
         End Using
 
         ' The caller displays this value as the result.
@@ -176,8 +175,7 @@ Partial Public Class FormConvert
 
     ''' <summary>
     ''' Parses Gp:{id}#{name}#{theme}*{link} and stores a new group. Returns 1 for a stored group,
-    ''' and 0 for other lines or after a separator error. The declared type is Integer, so the
-    ''' returned string is converted back.
+    ''' and 0 for other lines or after a separator error.
     ''' </summary>
     Private Function getgroupinfo(ByVal cline As String, ByVal marker As String()) As Integer
         Dim result As Integer = 0
@@ -186,7 +184,7 @@ Partial Public Class FormConvert
         Dim gName As String
         Dim gTheme As String
         Dim gType As String
-        Dim posGrp1, posGrp2, posDeim As Integer
+        Dim posGrp1, posGrp2, posDelim As Integer
         ' Fields            Gp:{id}#{name}#{theme}*{link}
 
         If (cline.StartsWith("Gp:")) Then
@@ -195,9 +193,9 @@ Partial Public Class FormConvert
             ' link 'abc'. The theme lies between the last '#' before the last '*' and the first '*'
             ' after that '#', so the name may hold '#' and '*' and the link '#' or '*'.
             posGrp1 = cline.IndexOf("#")
-            posDeim = cline.LastIndexOf("*")
-            posGrp2 = If(posDeim = -1, cline.LastIndexOf("#"), cline.LastIndexOf("#", posDeim))
-            posDeim = cline.IndexOf("*", posGrp2 + 1)
+            posDelim = cline.LastIndexOf("*")
+            posGrp2 = If(posDelim = -1, cline.LastIndexOf("#"), cline.LastIndexOf("#", posDelim))
+            posDelim = cline.IndexOf("*", posGrp2 + 1)
             If (posGrp1 = -1 Or posGrp2 = -1) Then
                 MsgBox(cline + " enthält zuwenige Trenner (#)!", MsgBoxStyle.Critical, "Missing Separators")
                 Return 0
@@ -207,14 +205,14 @@ Partial Public Class FormConvert
                 MsgBox(cline + " enthält zuwenige Trenner (#)!", MsgBoxStyle.Critical, "Missing Separators")
                 Return 0
             End If
-            If (posDeim = -1) Then
+            If (posDelim = -1) Then
                 MsgBox(cline + " enthält zuwenige Trenner (*)!", MsgBoxStyle.Critical, "Missing Separators")
                 Return 0
             End If
             gID = cline.Substring(3, posGrp1 - 3)
             gName = cline.Substring(posGrp1 + 1, posGrp2 - posGrp1 - 1)
-            gTheme = cline.Substring(posGrp2 + 1, posDeim - posGrp2 - 1)
-            gLink = cline.Substring(posDeim + 1)
+            gTheme = cline.Substring(posGrp2 + 1, posDelim - posGrp2 - 1)
+            gLink = cline.Substring(posDelim + 1)
             gType = "---"
             ' The first letter of the ID picks the fcnt slot, and F, G, C and D share slot 1. Any
             ' other letter keeps type '---' and is counted nowhere, but the group is still stored.
@@ -324,7 +322,7 @@ Partial Public Class FormConvert
 
 
         End If
-        Return result.ToString()
+        Return result
     End Function
 
 End Class

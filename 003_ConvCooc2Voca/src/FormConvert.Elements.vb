@@ -111,8 +111,6 @@ Partial Public Class FormConvert
         Next
         root.appendChild(vocaDOM.CreateTextNode(vbNewLine))
 
-
-        Exit Sub
         '--------------------------------------------------------------------------------------------------------------------------------------------------
     End Sub
 
@@ -123,13 +121,9 @@ Partial Public Class FormConvert
     Private Sub createlinks(ByVal counter As Integer(), ByVal increment As Integer)
 
         '--------------------------------------------------------------------------------------------------------------------------------------------------
-        Dim wert(9), afb(12) As String
+        Dim wert(9) As String
         Dim i, index As Integer
         index = 0
-
-        For i = 1 To 12
-            afb(i) = ""
-        Next
 
 
         ' wcnt(10) gives how many wordCoo entries to write. wordCoo must hold that many after
@@ -147,8 +141,6 @@ Partial Public Class FormConvert
             wert(7) = wordCoo(i).textgrp
             wert(8) = wordCoo(i).textcdeu
             wert(9) = wordCoo(i).textceng
-            ' setLang must be between 0 and 12, or this index throws.
-            afb(setLang) = ""
 
             root.appendChild(linkDOM.CreateTextNode(vbNewLine & vbTab))
             node = linkDOM.CreateElement("ns1:Kookkurrenz")
@@ -171,8 +163,6 @@ Partial Public Class FormConvert
             root.appendChild(node)
         Next
         root.appendChild(linkDOM.CreateTextNode(vbNewLine))
-
-        Exit Sub
     End Sub
 
     '   initierung
@@ -181,103 +171,33 @@ Partial Public Class FormConvert
 
         ' Each list gets its own new empty entry at index 0, so all readers start at 1. The
         ' lists must already exist before this is called.
-        Dim p1 As New wordtype
+        Dim fakeword As New wordtype
 
-        wordPro.Add(p1) : p1 = Nothing
-        p1 = New wordtype
-        wordNom.Add(p1) : p1 = Nothing
-        p1 = New wordtype
-        wordVer.Add(p1) : p1 = Nothing
-        p1 = New wordtype
-        wordAdv.Add(p1) : p1 = Nothing
-        p1 = New wordtype
-        wordAdj.Add(p1) : p1 = Nothing
-        p1 = New wordtype
-        wordPre.Add(p1) : p1 = Nothing
-        p1 = New wordtype
-        wordPar.Add(p1) : p1 = Nothing
-        p1 = New wordtype
-        wordJun.Add(p1) : p1 = Nothing
-        p1 = New wordtype
-        wordExp.Add(p1) : p1 = Nothing
-        p1 = New wordtype
-        wordCoo.Add(p1) : p1 = Nothing
+        wordPro.Add(fakeword) : fakeword = Nothing
+        fakeword = New wordtype
+        wordNom.Add(fakeword) : fakeword = Nothing
+        fakeword = New wordtype
+        wordVer.Add(fakeword) : fakeword = Nothing
+        fakeword = New wordtype
+        wordAdv.Add(fakeword) : fakeword = Nothing
+        fakeword = New wordtype
+        wordAdj.Add(fakeword) : fakeword = Nothing
+        fakeword = New wordtype
+        wordPre.Add(fakeword) : fakeword = Nothing
+        fakeword = New wordtype
+        wordPar.Add(fakeword) : fakeword = Nothing
+        fakeword = New wordtype
+        wordJun.Add(fakeword) : fakeword = Nothing
+        fakeword = New wordtype
+        wordExp.Add(fakeword) : fakeword = Nothing
+        fakeword = New wordtype
+        wordCoo.Add(fakeword) : fakeword = Nothing
 
-        Dim p5 As New grouptype
-        groupAll.Add(p5) : p5 = Nothing
+        Dim fakegroup As New grouptype
+        groupAll.Add(fakegroup) : fakegroup = Nothing
 
 
     End Sub
 
-
-End Class
-
-Class wordtype
-    Implements IComparable
-
-    Public textword As String
-    Public textrefl As String
-    Public textkon As String
-    Public textsyn As String
-    Public textlev As String       ' level:grade
-    Public textthm As String       ' thema
-    Public textgrp As String       ' group:class
-    Public textcdeu As String
-    Public textceng As String
-
-
-    Public Function CompareTo(ByVal obj As Object) As Integer Implements IComparable.CompareTo
-        Dim ob1 As wordtype = DirectCast(obj, wordtype)
-        ' Culture-sensitive comparison, in which Nothing sorts before any string.
-        Return String.Compare(Me.textword, ob1.textword)
-    End Function
-
-    'compare text-strings
-    Public Shared Function sortYearAscending() As System.Collections.IComparer
-
-        Return CType(New WordListElementSortingHelper, System.Collections.IComparer)
-
-    End Function
-
-    ' It uses a comparer to perform (language-sensitive) string comparison operations.
-    Private Class WordListElementSortingHelper
-        Implements System.Collections.IComparer
-        ''' <summary>
-        ''' Sorts by textword in the current culture. Strings that tie in the culture are then
-        ''' ordered by an ordinal comparison, so the sort order is deterministic.
-        ''' </summary>
-        Public Function Compare(ByVal a As Object, ByVal b As Object) As Integer Implements System.Collections.IComparer.Compare
-
-            ' Convert the parameters to wordtype objects
-            Dim lhs As wordtype = CType(a, wordtype)
-            Dim rhs As wordtype = CType(b, wordtype)
-
-            ' Perform a culture-sensitive comparison using the current culture.
-            Dim Result As Integer = System.StringComparer.CurrentCulture.Compare(lhs.textword, rhs.textword)
-
-            ' Determine if a culture-sensitive comparison resulted in a tie
-            If Result = 0 Then
-                ' Use an ordinal comparison to break the tie.
-                Result = System.StringComparer.Ordinal.Compare(lhs.textword, rhs.textword)
-            End If
-
-            Return Result
-        End Function
-    End Class
-End Class
-
-Public Class grouptype
-
-    ''' <summary>
-    ''' This field is declared before the arrays, so its value is set when they are sized, which
-    ''' gives 36 slots each.
-    ''' </summary>
-    Private groupMax As Integer = 35
-
-    '     <ID></ID>
-    Public ID, thm, nam, type, link As String
-    Public count As Integer
-    '   <GrpMem>partofspeech + index</GrpMem>
-    Public partofspeech(groupMax), index(groupMax) As String
 
 End Class

@@ -20,7 +20,7 @@ Partial Public Class FormConvert
 		'
 		' Erzeugen des KopfEintrags
 		'
-		Dim m(12), countTopic(4, 2) As Long
+		Dim langcnt(12), countTopic(4, 2) As Long
 		' Gives dd.MM.yyyy, e.g. 5 March 2018 becomes "05.03.2018". Date and time are read
 		' separately, so a run at midnight can pair one day's date with the next day's time.
 		Dim zdat As Date = Date.Today.Date
@@ -30,11 +30,11 @@ Partial Public Class FormConvert
 		Dim z As Integer
 
 		For z = 1 To 12
-			m(12) = "0"
+			langcnt(z) = 0
 		Next
 		' Only the current language's slot gets the total. The other slots keep whatever value
 		' they already hold.
-		m(setLang) = wcnt(0)
+		langcnt(setLang) = wcnt(0)
 
 		' Sums each topic area over its numbered topics: A is 1-7, B is 8-15, C is 16-19, D is
 		' 20-26. Column 1 holds entry counts and column 2 holds group counts. If topic numbering
@@ -78,29 +78,29 @@ Partial Public Class FormConvert
 		' Deutsch, 1 English, 2 Francais, 3 Espanol, 4 Italiano, 5 Portoges, 6 Dansk, 7 Svenska, 8
 		' Ellenika, 9 Russkij, 10 Polski, 11 Hrvatski. setLang must use this numbering. "00000"
 		' pads, so 1234 prints "01234", while values above 99999 print wider and break the column.
-		dataDOM = vocaDOM.CreateComment(" Deutsch : xx.xx.2018 : " & m(0).ToString("00000") & " ")
+		dataDOM = vocaDOM.CreateComment(" Deutsch : xx.xx.2018 : " & langcnt(0).ToString("00000") & " ")
 		vocaDOM.AppendChild(dataDOM)
-		dataDOM = vocaDOM.CreateComment(" English : xx.xx.2018 : " & m(1).ToString("00000") & " ")
+		dataDOM = vocaDOM.CreateComment(" English : xx.xx.2018 : " & langcnt(1).ToString("00000") & " ")
 		vocaDOM.AppendChild(dataDOM)
-		dataDOM = vocaDOM.CreateComment(" Italiano: xx.xx.2018 : " & m(4).ToString("00000") & " ")
+		dataDOM = vocaDOM.CreateComment(" Italiano: xx.xx.2018 : " & langcnt(4).ToString("00000") & " ")
 		vocaDOM.AppendChild(dataDOM)
-		dataDOM = vocaDOM.CreateComment(" Francais: xx.xx.2018 : " & m(2).ToString("00000") & " ")
+		dataDOM = vocaDOM.CreateComment(" Francais: xx.xx.2018 : " & langcnt(2).ToString("00000") & " ")
 		vocaDOM.AppendChild(dataDOM)
-		dataDOM = vocaDOM.CreateComment(" Espanol : xx.xx.2018 : " & m(3).ToString("00000") & " ")
+		dataDOM = vocaDOM.CreateComment(" Espanol : xx.xx.2018 : " & langcnt(3).ToString("00000") & " ")
 		vocaDOM.AppendChild(dataDOM)
-		dataDOM = vocaDOM.CreateComment(" Portoges: xx.xx.2018 : " & m(5).ToString("00000") & " ")
+		dataDOM = vocaDOM.CreateComment(" Portoges: xx.xx.2018 : " & langcnt(5).ToString("00000") & " ")
 		vocaDOM.AppendChild(dataDOM)
-		dataDOM = vocaDOM.CreateComment(" Ellenika: xx.xx.2018 : " & m(8).ToString("00000") & " ")
+		dataDOM = vocaDOM.CreateComment(" Ellenika: xx.xx.2018 : " & langcnt(8).ToString("00000") & " ")
 		vocaDOM.AppendChild(dataDOM)
-		dataDOM = vocaDOM.CreateComment(" Russkij : xx.xx.2018 : " & m(9).ToString("00000") & " ")
+		dataDOM = vocaDOM.CreateComment(" Russkij : xx.xx.2018 : " & langcnt(9).ToString("00000") & " ")
 		vocaDOM.AppendChild(dataDOM)
-		dataDOM = vocaDOM.CreateComment(" Polski  : xx.xx.2018 : " & m(10).ToString("00000") & " ")
+		dataDOM = vocaDOM.CreateComment(" Polski  : xx.xx.2018 : " & langcnt(10).ToString("00000") & " ")
 		vocaDOM.AppendChild(dataDOM)
-		dataDOM = vocaDOM.CreateComment(" Dansk   : xx.xx.2018 : " & m(6).ToString("00000") & " ")
+		dataDOM = vocaDOM.CreateComment(" Dansk   : xx.xx.2018 : " & langcnt(6).ToString("00000") & " ")
 		vocaDOM.AppendChild(dataDOM)
-		dataDOM = vocaDOM.CreateComment(" Svenska : xx.xx.2018 : " & m(7).ToString("00000") & " ")
+		dataDOM = vocaDOM.CreateComment(" Svenska : xx.xx.2018 : " & langcnt(7).ToString("00000") & " ")
 		vocaDOM.AppendChild(dataDOM)
-		dataDOM = vocaDOM.CreateComment(" Hrvatski: xx.xx.2018 : " & m(11).ToString("00000") & " ")
+		dataDOM = vocaDOM.CreateComment(" Hrvatski: xx.xx.2018 : " & langcnt(11).ToString("00000") & " ")
 		vocaDOM.AppendChild(dataDOM)
 		dataDOM = vocaDOM.CreateComment(" Context : xx.xx.2018 ")
 		vocaDOM.AppendChild(dataDOM)

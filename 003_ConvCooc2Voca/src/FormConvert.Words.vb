@@ -2,18 +2,6 @@ Imports System.IO
 Partial Public Class FormConvert
     Inherits Form
 
-#Region "global declarations array for counting words and numbers"
-
-#End Region
-
-#Region "global declarations for lists of ten types of words and groups "
-
-#End Region
-
-#Region "global declaration for setting markers, levels and themes"
-
-#End Region
-
 #Region "declarations of 3 core tasks during each read-loop"
 
     Private Function checkword(cline As String, marker() As String) As String()
@@ -26,10 +14,7 @@ Partial Public Class FormConvert
 
         Dim readline() As String                                    'field temporary used to split different parts of a word into different fields
 
-        Dim tlc As Integer                                          'counter to count all characters of a linetext 
         Dim wlc As Integer                                          'counter to count all characters of a word or setting example
-        Dim st1 As Integer                                          'starting point for string where loop should stop 
-        Dim st2 As Integer                                          'starting point to continue next search in checked string
         Dim findwordinfo(9) As String                               'temporary wordinfo
         'we're looking for a marker which determines which type of word we're facing (line begins with marker)
         'or if we are facing a line for a setting which we have to take into account (line begins with setting)
@@ -37,10 +22,6 @@ Partial Public Class FormConvert
         Dim i As Integer                                            'Loop counter
 
         'defining characters which are used to determine length, position and naming a bloc
-        Dim lpar As Integer
-        Dim rpar As Integer
-        Dim lbra As Integer
-        Dim rbra As Integer
         Dim lcur As Integer
         Dim rcur As Integer
         Dim lang As Integer
@@ -83,17 +64,8 @@ Partial Public Class FormConvert
                 wordinfo(8) = findwordinfo(7)
                 wordinfo(9) = findwordinfo(8)
 
-                st1 = 4
-                tlc = cline.Length - 1
-
-                lpar = cline.IndexOf("(")                         '(   81 for level code
-                lbra = cline.IndexOf("[")                         '[    2 for group code
-                rbra = cline.LastIndexOf("[")                     '{   15 for theme code
                 lcur = cline.IndexOf("{")
                 lang = cline.IndexOf("<")                         '<    7 for content warning
-                rpar = cline.IndexOf(")")                         ')
-                rbra = cline.IndexOf("]")                         ']
-                rcur = cline.LastIndexOf("]")
                 rcur = cline.IndexOf("}")                         '}
                 rang = cline.IndexOf(">", lang + 1)               '>
                 ' A "<" left open runs to the end of the line.

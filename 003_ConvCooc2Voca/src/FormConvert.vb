@@ -65,7 +65,7 @@ Partial Public Class FormConvert
 
     Private Sub ButtonStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonStart.Click
         'vgl. http://www.online-kurse.net/vb-net/kapitel-11-standarddialoge-nutzen.html
-        Dim errcode As Integer
+        Dim result As Integer
 
         Me.OpenFileDialog1.InitialDirectory = Application.StartupPath
         Me.OpenFileDialog1.Filter = "*.txt|*.txt"
@@ -120,11 +120,11 @@ Partial Public Class FormConvert
             Me.groupMax = 35
             Me.groupAll = New List(Of grouptype)
 
-            errcode = conv2voka(CurrentFile, parameter, sortpar)
+            result = conv2voka(CurrentFile, parameter, sortpar)
 
             ' Shows the value conv2voka returns, which is wcnt(0). This replaces the progress
             ' texts written during the run.
-            Me.TextBoxResult.Text = errcode.ToString
+            Me.TextBoxResult.Text = result.ToString
         End If
     End Sub
 
