@@ -7,18 +7,6 @@ Imports System.Xml
 Partial Public Class FormConvert
     Inherits System.Windows.Forms.Form
 
-#Region "Declarations private"
-
-    ' Daten
-
-    ' Group-Databases
-
-    ' VokabularDB
-
-    ' XML-Data
-
-#End Region ' Declarations private
-
     ''' <summary>
     ''' Writes the file header as top-level comments on vocaDOM, in call order. XmlDocument places
     ''' each appended node after any existing child, so this must run before the root element is
@@ -27,10 +15,10 @@ Partial Public Class FormConvert
     ''' </summary>
     Private Sub createheader(ByVal par As Integer)
 
-        ' gcnte holds one entry count per language, indexed 0 to 12. tcnte(area, 1) holds summed
+        ' langcnt holds one entry count per language, indexed 0 to 12. tcnte(area, 1) holds summed
         ' entries and tcnte(area, 2) holds summed groups for areas 1 to 4. Index 0 of each
         ' dimension is never filled.
-        Dim gcnte(12) As Long, tcnte(4, 2) As Long
+        Dim langcnt(12) As Long, tcnte(4, 2) As Long
         Dim Lastdr As Date = Today.Date
         ' Format with "00" pads each part to two digits, so day 7 becomes "07". The result is
         ' always dd.MM.yyyy whatever the system culture is.
@@ -40,12 +28,12 @@ Partial Public Class FormConvert
         Dim strLasttm As String = Format(Lasttm.Hour, "00") & ":" & Format(Lasttm.Minute, "00") & ":" & Format(Lasttm.Second, "00")
 
         For i As Integer = 1 To 12
-            gcnte(12) = "0"
+            langcnt(i) = 0
         Next
 
         ' setLang must be between 0 and 12 or this throws. Its slot gets the total entry count, so
         ' only the language being converted shows a non-zero figure below.
-        gcnte(setLang) = wcnt(0)
+        langcnt(setLang) = wcnt(0)
 
         ' Topics 1 to 7 form area A, 8 to 15 area B, 16 to 19 area C and 20 to 26 area D. For
         ' example, tcnt(16..19) = 10, 20, 30, 40 gives tcnte(3, 1) = 100. Moving a topic between
@@ -96,30 +84,30 @@ Partial Public Class FormConvert
         vocaDOM.AppendChild(dataDOM)
         ' The lines below are not in index order. Deutsch 0, English 1, Francais 2, Espanol 3,
         ' Italiano 4, Portoges 5, Dansk 6, Svenska 7, Ellenika 8, Russkij 9, Polski 10, Hrvatski
-        ' 11. A new language line must use its gcnte index, not its position here.
-        dataDOM = vocaDOM.CreateComment(" Deutsch : 30.05.2016 : " & gcnte(0).ToString("00000") & " ")
+        ' 11. A new language line must use its langcnt index, not its position here.
+        dataDOM = vocaDOM.CreateComment(" Deutsch : 30.05.2016 : " & langcnt(0).ToString("00000") & " ")
         vocaDOM.AppendChild(dataDOM)
-        dataDOM = vocaDOM.CreateComment(" English : 30.09.2016 : " & gcnte(1).ToString("00000") & " ")
+        dataDOM = vocaDOM.CreateComment(" English : 30.09.2016 : " & langcnt(1).ToString("00000") & " ")
         vocaDOM.AppendChild(dataDOM)
-        dataDOM = vocaDOM.CreateComment(" Italiano: 30.06.2017 : " & gcnte(4).ToString("00000") & " ")
+        dataDOM = vocaDOM.CreateComment(" Italiano: 30.06.2017 : " & langcnt(4).ToString("00000") & " ")
         vocaDOM.AppendChild(dataDOM)
-        dataDOM = vocaDOM.CreateComment(" Francais: 30.01.2017 : " & gcnte(2).ToString("00000") & " ")
+        dataDOM = vocaDOM.CreateComment(" Francais: 30.01.2017 : " & langcnt(2).ToString("00000") & " ")
         vocaDOM.AppendChild(dataDOM)
-        dataDOM = vocaDOM.CreateComment(" Espanol : 30.03.2017 : " & gcnte(3).ToString("00000") & " ")
+        dataDOM = vocaDOM.CreateComment(" Espanol : 30.03.2017 : " & langcnt(3).ToString("00000") & " ")
         vocaDOM.AppendChild(dataDOM)
-        dataDOM = vocaDOM.CreateComment(" Portoges: 30.09.2017 : " & gcnte(5).ToString("00000") & " ")
+        dataDOM = vocaDOM.CreateComment(" Portoges: 30.09.2017 : " & langcnt(5).ToString("00000") & " ")
         vocaDOM.AppendChild(dataDOM)
-        dataDOM = vocaDOM.CreateComment(" Ellenika: 30.10.2017 : " & gcnte(8).ToString("00000") & " ")
+        dataDOM = vocaDOM.CreateComment(" Ellenika: 30.10.2017 : " & langcnt(8).ToString("00000") & " ")
         vocaDOM.AppendChild(dataDOM)
-        dataDOM = vocaDOM.CreateComment(" Russkij : 30.05.2017 : " & gcnte(9).ToString("00000") & " ")
+        dataDOM = vocaDOM.CreateComment(" Russkij : 30.05.2017 : " & langcnt(9).ToString("00000") & " ")
         vocaDOM.AppendChild(dataDOM)
-        dataDOM = vocaDOM.CreateComment(" Polski  : 30.11.2017 : " & gcnte(10).ToString("00000") & " ")
+        dataDOM = vocaDOM.CreateComment(" Polski  : 30.11.2017 : " & langcnt(10).ToString("00000") & " ")
         vocaDOM.AppendChild(dataDOM)
-        dataDOM = vocaDOM.CreateComment(" Dansk   : 30.12.2017 : " & gcnte(6).ToString("00000") & " ")
+        dataDOM = vocaDOM.CreateComment(" Dansk   : 30.12.2017 : " & langcnt(6).ToString("00000") & " ")
         vocaDOM.AppendChild(dataDOM)
-        dataDOM = vocaDOM.CreateComment(" Svenska : 30.07.2017 : " & gcnte(7).ToString("00000") & " ")
+        dataDOM = vocaDOM.CreateComment(" Svenska : 30.07.2017 : " & langcnt(7).ToString("00000") & " ")
         vocaDOM.AppendChild(dataDOM)
-        dataDOM = vocaDOM.CreateComment(" Hrvatski: 30.08.2017 : " & gcnte(11).ToString("00000") & " ")
+        dataDOM = vocaDOM.CreateComment(" Hrvatski: 30.08.2017 : " & langcnt(11).ToString("00000") & " ")
         vocaDOM.AppendChild(dataDOM)
         dataDOM = vocaDOM.CreateComment(" Context : 30.05.2016 ")
         vocaDOM.AppendChild(dataDOM)

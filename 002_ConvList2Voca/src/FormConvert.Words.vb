@@ -596,26 +596,26 @@ Partial Public Class FormConvert
     Private Sub checkgroup(ByVal grpID As String, ByVal wtype As String, ByVal index As Long)
         Dim i As Int32
         Dim idx(10) As Int32
-        Dim gcnt As Int32 'group's of word
-        Dim am1 As Int32
+        Dim grpcnt As Int32 'group's of word
+        Dim pos As Int32
         Dim found As Boolean = False
         Dim grouptmp As grouptype
-        ' Codes of four characters stand in steps of five, so "ABCD EFGH" (length 9) gives gcnt = 1
+        ' Codes of four characters stand in steps of five, so "ABCD EFGH" (length 9) gives grpcnt = 1
         ' and checks "ABCD" and "EFGH". Codes of five characters, which checkword accepts at
         ' lengths 5, 11, 17 and so on, stand in steps of six.
         Dim width As Int32 = If((grpID.Length - 4) Mod 5 = 0, 4, 5)
-        gcnt = CInt(Math.Floor(grpID.Length / (width + 1)))
+        grpcnt = CInt(Math.Floor(grpID.Length / (width + 1)))
         ' The cap of 10 keeps i within idx(0) to idx(10).
-        If gcnt > 10 Then gcnt = 10
+        If grpcnt > 10 Then grpcnt = 10
         ' Each of several IDs joins its own group or makes a new one.
-        If gcnt > 0 Then
-            For i = 0 To gcnt
+        If grpcnt > 0 Then
+            For i = 0 To grpcnt
                 checkgroup(grpID.Substring(i * (width + 1), width), wtype, index)
             Next
             Exit Sub
         End If
         'check if group existing
-        For i = 0 To gcnt
+        For i = 0 To grpcnt
             ' Exit For stops at the first matching group for each segment.
             For j As Int32 = 1 To groupAll.Count - 1
                 If grpID.Substring(i * (width + 1), width) = groupAll(j).ID Then
@@ -673,15 +673,15 @@ Partial Public Class FormConvert
 
         ElseIf found Then
             'update group
-            For i = 0 To gcnt
+            For i = 0 To grpcnt
                 ' The test runs before the increment, so a group holds at most 33 members at
                 ' positions 1 to 33, and partofspeech and index must accept index 33. A full group
                 ' does not take the word, and a warning is shown for each full segment.
                 If groupAll(idx(i)).count < 33 Then
                     groupAll(idx(i)).count = groupAll(idx(i)).count + 1
-                    am1 = groupAll(idx(i)).count
-                    groupAll(idx(i)).partofspeech(am1) = wtype
-                    groupAll(idx(i)).index(am1) = Format(index, "00000")
+                    pos = groupAll(idx(i)).count
+                    groupAll(idx(i)).partofspeech(pos) = wtype
+                    groupAll(idx(i)).index(pos) = Format(index, "00000")
                 Else
                     MsgBox("Gruppe " & grpID & " hat zu viel Elemente!", MsgBoxStyle.Exclamation, "Group has to much elements")
                 End If

@@ -155,7 +155,6 @@ Partial Public Class FormConvert
         Dim UnicodeReader As StreamReader
         Dim wgline As String
         Dim wordArray() As String = New String(5) {}
-        Dim groupinfo As String
 
         ' Entries 1 to 9 hold the counts given in the header lines, one per marker.
         Dim wordCountFromProfile(9) As Integer
@@ -192,7 +191,7 @@ Partial Public Class FormConvert
                 If (cdone < 9) Then
                     wordCountFromProfile = checkcounters(wgline, wordMarkers, wordCountFromProfile)
                 Else
-                    groupinfo = getgroupinfo(wgline, wordMarkers)
+                    getgroupinfo(wgline, wordMarkers)
 
                     wordArray = checkword(wgline, wordMarkers)
                     ' "none" and "Setting" are marker values returned by checkword. Setting lines are
@@ -450,6 +449,6 @@ Partial Public Class FormConvert
         End If
         ' The result is 1 for a valid group line and 0 for any other line or for a rejected group
         ' line.
-        Return CInt(gindex.ToString)
+        Return gindex
     End Function
 End Class

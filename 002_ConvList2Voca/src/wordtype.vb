@@ -17,11 +17,11 @@ Class wordtype
         Return String.Compare(Me.textword, other.textword)
     End Function
 
-    Public Shared Function sortYearAscending() As IComparer
-        Return New WordListElementSortingHelper()
+    Public Shared Function sortWordAscending() As IComparer
+        Return New WordTypeSortingHelper()
     End Function
 
-    Private Class WordListElementSortingHelper
+    Private Class WordTypeSortingHelper
         Implements IComparer
 
         Public Function Compare(ByVal a As Object, ByVal b As Object) As Integer Implements IComparer.Compare
