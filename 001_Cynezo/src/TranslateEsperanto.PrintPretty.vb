@@ -9,7 +9,7 @@ Partial Module TranslateEsperanto
     Public Function printPretty(ByVal strEsperanto As String) As String
         Dim strWork, strNew, strChar As String
         Dim strWorkArray() As String
-        Dim index, count As Integer
+        Dim count As Integer
         Dim flgDiac As Boolean
         Dim charSep() As String = {" "}
         Dim strFullText As String = "|"

@@ -377,7 +377,6 @@ Partial Module TranslateEsperanto
         ' Read the Coocurrency Vocabulary
         Dim CoocDoc As New XmlDocument
         Dim i, n As Integer
-        Dim myVocabulary As New clsVocabularyPro
         Dim r As Long
         Dim s As String
         Dim cocs As XmlNodeList

@@ -37,12 +37,10 @@ Partial Module TranslateEsperanto
 
         Dim xmlNodeListGrp As XmlNodeList
 
-        Dim vocInputString, vocHelpString, vocType As String
-        Dim vocCountWord, wrdType, wrdStandard, wrdGroupCnt, grpInd, grpCnt As Integer
-        Dim iCount, iCount1, iCount2, grpCount1 As Integer
-        Dim vocKonStr, vocThmStr, vocGrpStr As String
-        Dim vocNumStr, vocRepHelpString As String
-        Dim iDim, iCount3, wordInd, iSize, nivInd As Integer
+        Dim vocHelpString As String
+        Dim grpInd As Integer
+        Dim iCount, iCount1, iCount2 As Integer
+        Dim wordInd As Integer
         Dim xmlNodeListNiv As XmlNodeList
         Dim correctVocabulary As Boolean
         Dim checkGrpString As String
