@@ -1,5 +1,4 @@
 Partial Module TranslateEsperanto
-#Region "Step 4: Translation Rules"
 #Region "Get Txt from Grammar"
     ''' <summary>
     ''' Writes the analysed grammar in pubDataGrammar to xmlFile as indented XML, for inspection
@@ -145,8 +144,6 @@ Partial Module TranslateEsperanto
 
         Return True
     End Function
-
-#End Region
 
 #End Region
 End Module
