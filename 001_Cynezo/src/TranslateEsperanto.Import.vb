@@ -178,8 +178,8 @@ Partial Module TranslateEsperanto
             ' get the type const, index of word and translation
             importType = words(1)
             importIndex = CLng(words(2))
-            impWord = CStr(words(3))
-            impAll = CStr(words(4))
+            impWord = words(3)
+            impAll = words(4)
 
             ' Concatenate the separated words
             For i = 5 To words.Count - 1

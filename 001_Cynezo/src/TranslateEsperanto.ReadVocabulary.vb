@@ -1953,7 +1953,7 @@ Partial Module TranslateEsperanto
                         iCount1 = iCount1 + 1
                         ' InnerText includes the text of all descendants, so markup inside a
                         ' member element is flattened into one string.
-                        pubVocabularyGrp(wordInd)._GrpMember(iCount2) = xmlNodeListGrp.Item(iCount - 1).ChildNodes.Item(iCount2 - 1).InnerText.ToString
+                        pubVocabularyGrp(wordInd)._GrpMember(iCount2) = xmlNodeListGrp.Item(iCount - 1).ChildNodes.Item(iCount2 - 1).InnerText
 
                         ' Accepted member lengths are 8 or 12 for any group, and 9 or 13 only when
                         ' the group number starts with E. A failing length only warns; the member
