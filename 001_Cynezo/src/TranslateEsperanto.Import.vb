@@ -139,7 +139,7 @@ Partial Module TranslateEsperanto
         ' The header must match exactly, including case; otherwise nothing is imported and 0 is
         ' returned.
         If strLine <> "#CynezoImportFile#" Then
-            MsgBox("Wrong File Format? Please read the Manual!", 48 + 0, "Special Text File Format")
+            MsgBox("Wrong File Format? Please read the Manual!", vbExclamation + vbOKOnly, "Special Text File Format")
             sr.Close()
             fs.Close()
             Return importTotal
@@ -150,7 +150,7 @@ Partial Module TranslateEsperanto
         impLang = sr.ReadLine()
         ' read third line, should contain the full language name
         strLine = sr.ReadLine()
-        MsgBox("Importing " & impLang & " (" & strLine & ") ", 64, "Start Run-Time Import")
+        MsgBox("Importing " & impLang & " (" & strLine & ") ", vbInformation, "Start Run-Time Import")
 
         ' Only the first whitespace token of the second line becomes pubImpLang.
         words = regex.Split(impLang)
@@ -171,7 +171,7 @@ Partial Module TranslateEsperanto
 
             ' if word line is short or its index no number return with message
             If words.Count < 5 OrElse Not IsNumeric(words(2)) Then
-                MsgBox("Format of Line " & fileLineIndex.ToString & " (Word " & (fileLineIndex - 3).ToString & ") is not valid!" & vbNewLine & "Format is 'Count Type Index Eng_Meaning AnyLang'", 0 + 16, "Import aborted")
+                MsgBox("Format of Line " & fileLineIndex.ToString & " (Word " & (fileLineIndex - 3).ToString & ") is not valid!" & vbNewLine & "Format is 'Count Type Index Eng_Meaning AnyLang'", vbOKOnly + vbCritical, "Import aborted")
                 Exit Do
             End If
 
@@ -210,7 +210,7 @@ Partial Module TranslateEsperanto
                         End If
 
                     Else
-                        MsgBox("Index of Line " & fileLineIndex.ToString & " (Word " & (fileLineIndex - 3).ToString & ") is not valid!", 0 + 16, "Word ignored")
+                        MsgBox("Index of Line " & fileLineIndex.ToString & " (Word " & (fileLineIndex - 3).ToString & ") is not valid!", vbOKOnly + vbCritical, "Word ignored")
                     End If
                     typeIndex = 12
                 ElseIf importType = "Nom" Then
@@ -222,7 +222,7 @@ Partial Module TranslateEsperanto
                         End If
 
                     Else
-                        MsgBox("Index of Line " & fileLineIndex.ToString & " (Word " & (fileLineIndex - 3).ToString & ") is not valid!", 0 + 16, "Word ignored")
+                        MsgBox("Index of Line " & fileLineIndex.ToString & " (Word " & (fileLineIndex - 3).ToString & ") is not valid!", vbOKOnly + vbCritical, "Word ignored")
                     End If
                     typeIndex = 11
                 ElseIf importType = "Ver" Then
@@ -234,7 +234,7 @@ Partial Module TranslateEsperanto
                         End If
 
                     Else
-                        MsgBox("Index of Line " & fileLineIndex.ToString & " (Word " & (fileLineIndex - 3).ToString & ") is not valid!", 0 + 16, "Word ignored")
+                        MsgBox("Index of Line " & fileLineIndex.ToString & " (Word " & (fileLineIndex - 3).ToString & ") is not valid!", vbOKOnly + vbCritical, "Word ignored")
                     End If
                     typeIndex = 20
                 ElseIf importType = "Adv" Then
@@ -246,7 +246,7 @@ Partial Module TranslateEsperanto
                         End If
 
                     Else
-                        MsgBox("Index of Line " & fileLineIndex.ToString & " (Word " & (fileLineIndex - 3).ToString & ") is not valid!", 0 + 16, "Word ignored")
+                        MsgBox("Index of Line " & fileLineIndex.ToString & " (Word " & (fileLineIndex - 3).ToString & ") is not valid!", vbOKOnly + vbCritical, "Word ignored")
                     End If
                     typeIndex = 60
                 ElseIf importType = "Adj" Then
@@ -258,7 +258,7 @@ Partial Module TranslateEsperanto
                         End If
 
                     Else
-                        MsgBox("Index of Line " & fileLineIndex.ToString & " (Word " & (fileLineIndex - 3).ToString & ") is not valid!", 0 + 16, "Word ignored")
+                        MsgBox("Index of Line " & fileLineIndex.ToString & " (Word " & (fileLineIndex - 3).ToString & ") is not valid!", vbOKOnly + vbCritical, "Word ignored")
                     End If
                     typeIndex = 40
                 ElseIf importType = "Pre" Then
@@ -270,7 +270,7 @@ Partial Module TranslateEsperanto
                         End If
 
                     Else
-                        MsgBox("Index of Line " & fileLineIndex.ToString & " (Word " & (fileLineIndex - 3).ToString & ") is not valid!", 0 + 16, "Word ignored")
+                        MsgBox("Index of Line " & fileLineIndex.ToString & " (Word " & (fileLineIndex - 3).ToString & ") is not valid!", vbOKOnly + vbCritical, "Word ignored")
                     End If
                     typeIndex = 50
                 ElseIf importType = "Par" Then
@@ -282,7 +282,7 @@ Partial Module TranslateEsperanto
                         End If
 
                     Else
-                        MsgBox("Index of Line " & fileLineIndex.ToString & " (Word " & (fileLineIndex - 3).ToString & ") is not valid!", 0 + 16, "Word ignored")
+                        MsgBox("Index of Line " & fileLineIndex.ToString & " (Word " & (fileLineIndex - 3).ToString & ") is not valid!", vbOKOnly + vbCritical, "Word ignored")
                     End If
                     typeIndex = 70
                 ElseIf importType = "Jun" Then
@@ -294,7 +294,7 @@ Partial Module TranslateEsperanto
                         End If
 
                     Else
-                        MsgBox("Index of Line " & fileLineIndex.ToString & " (Word " & (fileLineIndex - 3).ToString & ") is not valid!", 0 + 16, "Word ignored")
+                        MsgBox("Index of Line " & fileLineIndex.ToString & " (Word " & (fileLineIndex - 3).ToString & ") is not valid!", vbOKOnly + vbCritical, "Word ignored")
                     End If
                     typeIndex = 80
                 ElseIf importType = "Exp" Then
@@ -306,11 +306,11 @@ Partial Module TranslateEsperanto
                         End If
 
                     Else
-                        MsgBox("Index of Line " & fileLineIndex.ToString & " (Word " & (fileLineIndex - 3).ToString & ") is not valid!", 0 + 16, "Word ignored")
+                        MsgBox("Index of Line " & fileLineIndex.ToString & " (Word " & (fileLineIndex - 3).ToString & ") is not valid!", vbOKOnly + vbCritical, "Word ignored")
                     End If
                     typeIndex = 90
                 Else
-                    MsgBox("Word Type of Line " & fileLineIndex.ToString & " (Word " & (fileLineIndex - 3).ToString & ") is not valid!", 0 + 16, "Word ignored")
+                    MsgBox("Word Type of Line " & fileLineIndex.ToString & " (Word " & (fileLineIndex - 3).ToString & ") is not valid!", vbOKOnly + vbCritical, "Word ignored")
                 End If
 
                 ' typeIndex keeps its value from an earlier line when the type is unknown, but it
