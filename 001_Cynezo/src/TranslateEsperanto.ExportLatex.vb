@@ -10,7 +10,7 @@ Partial Module TranslateEsperanto
 
         Dim Iu As Integer
         Dim Ix As Integer
-        Dim feminin As Boolean
+        Dim append As Boolean
         Dim intTabl() As Integer
         Dim longWor() As Long
         Dim T0 As Integer
@@ -39,8 +39,8 @@ Partial Module TranslateEsperanto
         Dim Heute As Date = DateTime.Today.Date
         ' Day.month.year without zero padding. It only appears in a header comment.
         Dim datWin As String = Heute.Day & "." & Heute.Month & "." & Heute.Year
-        Dim pubV As DateTime = Now
-        Dim timWin As String = Format(pubV.Hour, "00") & ":" & Format(pubV.Minute, "00") & ":" & Format(pubV.Second, "00")
+        Dim timNow As DateTime = Now
+        Dim timWin As String = Format(timNow.Hour, "00") & ":" & Format(timNow.Minute, "00") & ":" & Format(timNow.Second, "00")
 
         ' The page budget is counted in rows, one entry per fontSize: page capacity, chapter
         ' heading cost, section heading cost, group title cost and table overhead.
@@ -151,9 +151,9 @@ Partial Module TranslateEsperanto
         speclanguages(1) = "αβγδεζηθικλμνξοπρςστυφχψωάέήίόύώϊΐΰΑΒΓΔΕΖΗΘΙΚΛΜΝΞΟΠΡΣΤΥΦΧΨΩΆΈΉΊΌΎΏΪΫ"
         speclanguages(2) = "абвгдеёжзийклмнопрстуфхцчшщъыьэюяАБВГДЕЁЖЗИЙКЛМНОПРСТУФХЦЧШЩЪЫЬЭЮЯ"
 
-        feminin = False
-        ' feminin is the append flag, so False overwrites any existing file.
-        Dim objWriter2 As New System.IO.StreamWriter(texFile, feminin, System.Text.Encoding.UTF8)
+        append = False
+        ' False overwrites any existing file.
+        Dim objWriter2 As New System.IO.StreamWriter(texFile, append, System.Text.Encoding.UTF8)
         ' "1" & fontSize gives 10pt, 11pt or 12pt for fontSize 0, 1 or 2.
         objWriter2.WriteLine("\documentclass[1" & fontSize & "pt,twoside]{report}")
         objWriter2.WriteLine("% created by Cynezo at " & datWin & " at " & timWin)
@@ -439,11 +439,11 @@ Partial Module TranslateEsperanto
         ' released the file.
         replaceSpecChars(texFile, texFile)
 
-        Dim pubEBook As ThemBook
-        pubEBook._Tables = intTabl
-        pubEBook._Words = longWor
+        Dim book As ThemBook
+        book._Tables = intTabl
+        book._Words = longWor
 
-        Return pubEBook
+        Return book
     End Function
 
 

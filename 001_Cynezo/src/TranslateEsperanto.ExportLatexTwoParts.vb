@@ -21,13 +21,13 @@ Partial Module TranslateEsperanto
                                                     ByVal Lang22 As Integer,
                                                     ByVal val As Integer
                                                    ) As ThemBook
-        Dim direction As Boolean
-        Dim actLang As Integer
+        Dim append As Boolean
+        Dim numMembers As Integer
         Dim docLang(2) As String
         Dim docLang2(2, 3) As String
         Dim numNivTit As String
         Dim startTitle(2) As String
-        Dim zeile(3) As String
+        Dim texFiles(3) As String
 
         Dim sw(3) As StreamWriter
         Dim swg As StreamWriter
@@ -51,7 +51,7 @@ Partial Module TranslateEsperanto
         Dim thm As Integer
         Dim ph As Integer
         Dim lln As Integer
-        Dim expLang1 As Long
+        Dim memIndex As Long
         Dim getLang1 As String
         Dim getLang21 As String
         Dim getLang22 As String
@@ -68,7 +68,7 @@ Partial Module TranslateEsperanto
         Dim currDate As String = CStr(currDT.Day) + "." + CStr(currDT.Month) + "." + CStr(currDT.Year)
         Dim currClock As String
 
-        Dim pubVocab As String
+        Dim strType As String
 
         Dim nm As String
 
@@ -112,9 +112,9 @@ Partial Module TranslateEsperanto
         ' Everything from the first ".tex" on is dropped, so "book.tex" yields book1.tex,
         ' book2.tex and book3.tex.
         pureTexFile = texFile.Substring(0, texFile.IndexOf(".tex"))
-        zeile(1) = pureTexFile + "1.tex"
-        zeile(2) = pureTexFile + "2.tex"
-        zeile(3) = pureTexFile + "3.tex"
+        texFiles(1) = pureTexFile + "1.tex"
+        texFiles(2) = pureTexFile + "2.tex"
+        texFiles(3) = pureTexFile + "3.tex"
 
 
         docLang(1) = "german"
@@ -257,10 +257,10 @@ Partial Module TranslateEsperanto
         End If
 
         ' False overwrites existing files instead of appending to them.
-        direction = False
-        sw1 = New StreamWriter(zeile(1), direction, System.Text.Encoding.UTF8)
-        sw2 = New StreamWriter(zeile(2), direction, System.Text.Encoding.UTF8)
-        swg = New StreamWriter(zeile(3), direction, System.Text.Encoding.UTF8)
+        append = False
+        sw1 = New StreamWriter(texFiles(1), append, System.Text.Encoding.UTF8)
+        sw2 = New StreamWriter(texFiles(2), append, System.Text.Encoding.UTF8)
+        swg = New StreamWriter(texFiles(3), append, System.Text.Encoding.UTF8)
         sw(1) = sw1
         sw(2) = sw2
         sw(3) = swg
@@ -447,7 +447,7 @@ Partial Module TranslateEsperanto
             For gr = 1 To countVocGroup
 
                 ' Element 0 of _GrpMember holds the member count; members sit at 1 to that count.
-                actLang = CInt(pubVocabularyGrp(gr)._GrpMember(0))
+                numMembers = CInt(pubVocabularyGrp(gr)._GrpMember(0))
 
                 ' The group number prefix picks the output file: "F" goes to file 1 (A1/A2/B1),
                 ' "G" or "D" to file 2 (B2/C1/C2), "EF" to file 3 (technical terms). ph indexes
@@ -467,16 +467,16 @@ Partial Module TranslateEsperanto
                 ' Counts complete rows before anything is written, so the group can be filtered by
                 ' val and its height is known for page fitting. Like the rows written below, it
                 ' needs a word in every column.
-                For lln = 1 To actLang
+                For lln = 1 To numMembers
                     ' Each member is a three-letter word type followed by an index, e.g. "Nom123"
                     ' gives type "Nom" and index 123; a non-numeric tail makes CLng throw.
-                    expLang1 = CLng(pubVocabularyGrp(gr)._GrpMember(lln).Substring(3))
-                    pubVocab = pubVocabularyGrp(gr)._GrpMember(lln).Substring(0, 3)
+                    memIndex = CLng(pubVocabularyGrp(gr)._GrpMember(lln).Substring(3))
+                    strType = pubVocabularyGrp(gr)._GrpMember(lln).Substring(0, 3)
 
-                    getLang1 = getWord2(Lang1, pubVocab, expLang1)
-                    getLang21 = getWord2(Lang21, pubVocab, expLang1)
+                    getLang1 = getWord2(Lang1, strType, memIndex)
+                    getLang21 = getWord2(Lang21, strType, memIndex)
                     If Not Lang22 = -1 Then
-                        getLang22 = getWord2(Lang22, pubVocab, expLang1)
+                        getLang22 = getWord2(Lang22, strType, memIndex)
                     Else
                         getLang22 = "-----"
                     End If
@@ -564,31 +564,31 @@ Partial Module TranslateEsperanto
                         sw(ph).WriteLine(inpLang1(titGerEng) + " " + col2 + " " + inpLang21(titGerEng) + " \\ \hline")
                     End If
 
-                    For lln = 1 To actLang
-                        expLang1 = CLng(pubVocabularyGrp(gr)._GrpMember(lln).Substring(3))
-                        pubVocab = pubVocabularyGrp(gr)._GrpMember(lln).Substring(0, 3)
+                    For lln = 1 To numMembers
+                        memIndex = CLng(pubVocabularyGrp(gr)._GrpMember(lln).Substring(3))
+                        strType = pubVocabularyGrp(gr)._GrpMember(lln).Substring(0, 3)
                         getLang1 = ""
                         If Lang1 = 1 Then
-                            If pubVocab = "Nom" Then
-                                getLang1 = pubVocabularyNom(expLang1)._GerNomen
-                            ElseIf pubVocab = "Ver" Then
-                                getLang1 = pubVocabularyVer(expLang1)._GerVerb
-                            ElseIf pubVocab = "Adj" Then
-                                getLang1 = pubVocabularyAdj(expLang1)._GerAdjective
+                            If strType = "Nom" Then
+                                getLang1 = pubVocabularyNom(memIndex)._GerNomen
+                            ElseIf strType = "Ver" Then
+                                getLang1 = pubVocabularyVer(memIndex)._GerVerb
+                            ElseIf strType = "Adj" Then
+                                getLang1 = pubVocabularyAdj(memIndex)._GerAdjective
                             End If
                         ElseIf Lang1 = 2 Then
-                            If pubVocab = "Nom" Then
-                                getLang1 = pubVocabularyNom(expLang1)._EngNomen
-                            ElseIf pubVocab = "Ver" Then
-                                getLang1 = pubVocabularyVer(expLang1)._EngVerb
-                            ElseIf pubVocab = "Adj" Then
-                                getLang1 = pubVocabularyAdj(expLang1)._EngAdjective
+                            If strType = "Nom" Then
+                                getLang1 = pubVocabularyNom(memIndex)._EngNomen
+                            ElseIf strType = "Ver" Then
+                                getLang1 = pubVocabularyVer(memIndex)._EngVerb
+                            ElseIf strType = "Adj" Then
+                                getLang1 = pubVocabularyAdj(memIndex)._EngAdjective
                             End If
                         End If
 
-                        getLang21 = getWord2(Lang21, pubVocab, expLang1)
+                        getLang21 = getWord2(Lang21, strType, memIndex)
                         If Not Lang22 = -1 Then
-                            getLang22 = getWord2(Lang22, pubVocab, expLang1)
+                            getLang22 = getWord2(Lang22, strType, memIndex)
                         Else
                             getLang22 = "-----"
                         End If
@@ -675,7 +675,7 @@ Partial Module TranslateEsperanto
         Next
 
         For thmLang = 1 To 3
-            replaceSpecChars(zeile(thmLang), zeile(thmLang))
+            replaceSpecChars(texFiles(thmLang), texFiles(thmLang))
         Next
 
         ' Index 0 holds the total, 1 to 3 the values per file.
