@@ -12,7 +12,7 @@ Partial Module TranslateEsperanto
         Dim count As Integer
         Dim flgDiac As Boolean
         Dim charSep() As String = {" "}
-        Dim strFullText As String = "|"
+        Dim strMarker As String = "|"
 
         '≊ ===============================================================================================
         '≊ purge extraneous spaces
@@ -33,7 +33,7 @@ Partial Module TranslateEsperanto
             Select Case strChar
                 ' The marker itself is never copied to the output. A second marker in a row just
                 ' keeps the flag set.
-                Case strFullText    '≊ text marker
+                Case strMarker    '≊ text marker
                     flgDiac = True
                 Case Else       '≊ change letter only
                     If flgDiac = False Then

@@ -54,12 +54,12 @@ Partial Module TranslateEsperanto
             tmpDoc = GrammarDoc.GetElementsByTagName("Sentence")
             SentenceGrammar.countSentence = tmpDoc.Count
             For i = 1 To SentenceGrammar.countSentence
-                Dim nodeList As XmlNode = tmpDoc.Item(i - 1)
+                Dim xmlSentence As XmlNode = tmpDoc.Item(i - 1)
                 ' Only direct children are counted, matched by exact, case-sensitive element name,
                 ' and any other child is ignored. The counters start at zero because _Sentence was
                 ' just ReDim'd.
-                For j = 1 To nodeList.ChildNodes.Count
-                    sName = nodeList.ChildNodes(j - 1).Name
+                For j = 1 To xmlSentence.ChildNodes.Count
+                    sName = xmlSentence.ChildNodes(j - 1).Name
                     If sName = "Subjekt" Then
                         SentenceGrammar._Sentence(i)._numSubjects = SentenceGrammar._Sentence(i)._numSubjects + 1
                     ElseIf sName = "Preadikat" Then

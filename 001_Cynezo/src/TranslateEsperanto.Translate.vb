@@ -139,7 +139,7 @@ Partial Module TranslateEsperanto
             ' subject, predicate and object order.
             n = 1 + pubDataGrammar._Sentence(k)._cumNumObjects
             If (pubDataGrammar._Object(n)._Type = "Relativpron" And CInt(Val(pubDataGrammar._Object(n)._Case)) > 1) Then
-                GoTo done
+                GoTo objects
             End If
 
 ' The target of the jump back from the early object pass. flag becomes True here, so every part
@@ -536,7 +536,7 @@ subjects:
             junction = ""
             particle = ""
 
-done:
+objects:
             ' Set when the early pass wrote an object for this sentence; it is reset to False for
             ' each sentence before any jump, and again before the normal pass.
             If (doneObject = False) Then

@@ -288,7 +288,7 @@ Partial Module TranslateEsperanto
         ''' Returns a comparer that also orders by _wordListSort. Unlike CompareTo, it falls back to
         ''' an ordinal comparison when the culture comparison reports equality.
         ''' </summary>
-        Public Shared Function sortYearAscending() As System.Collections.IComparer
+        Public Shared Function sortAscending() As System.Collections.IComparer
             Return New WordListElementSortingHelper()
         End Function
 
