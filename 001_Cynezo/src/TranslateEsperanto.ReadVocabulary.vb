@@ -2138,8 +2138,6 @@ Partial Module TranslateEsperanto
             MsgBox(vocHelpString, vbOKOnly + vbInformation, "Technical Vocabulary!")
         End If
 
-ExitCase:
-
         ' Returns True after a full read, also for an unrecognised fileType. On a load failure the
         ' Exit Function in the Catch returns False instead.
         Return correctVocabulary
