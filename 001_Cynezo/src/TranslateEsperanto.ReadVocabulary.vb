@@ -37,12 +37,10 @@ Partial Module TranslateEsperanto
 
         Dim xmlNodeListGrp As XmlNodeList
 
-        Dim vocInputString, vocHelpString, vocType As String
-        Dim vocCountWord, wrdType, wrdStandard, wrdGroupCnt, grpInd, grpCnt As Integer
-        Dim iCount, iCount1, iCount2, grpCount1 As Integer
-        Dim vocKonStr, vocThmStr, vocGrpStr As String
-        Dim vocNumStr, vocRepHelpString As String
-        Dim iDim, iCount3, wordInd, iSize, nivInd As Integer
+        Dim vocHelpString As String
+        Dim grpInd As Integer
+        Dim iCount, iCount1, iCount2 As Integer
+        Dim wordInd As Integer
         Dim xmlNodeListNiv As XmlNodeList
         Dim correctVocabulary As Boolean
         Dim checkGrpString As String
@@ -1955,7 +1953,7 @@ Partial Module TranslateEsperanto
                         iCount1 = iCount1 + 1
                         ' InnerText includes the text of all descendants, so markup inside a
                         ' member element is flattened into one string.
-                        pubVocabularyGrp(wordInd)._GrpMember(iCount2) = xmlNodeListGrp.Item(iCount - 1).ChildNodes.Item(iCount2 - 1).InnerText.ToString
+                        pubVocabularyGrp(wordInd)._GrpMember(iCount2) = xmlNodeListGrp.Item(iCount - 1).ChildNodes.Item(iCount2 - 1).InnerText
 
                         ' Accepted member lengths are 8 or 12 for any group, and 9 or 13 only when
                         ' the group number starts with E. A failing length only warns; the member
@@ -2139,8 +2137,6 @@ Partial Module TranslateEsperanto
             vocHelpString = formatPretty(pubVocExtAvail(1), 4) + " Astronomy" + vbCrLf + formatPretty(pubVocExtAvail(2), 4) + " Biology" + vbCrLf + formatPretty(pubVocExtAvail(3), 4) + " Chemestry" + vbCrLf + formatPretty(pubVocExtAvail(4), 4) + " Medicine" + vbCrLf + formatPretty(pubVocExtAvail(5), 4) + " Economy" + vbCrLf + formatPretty(pubVocExtAvail(6), 4) + " Geosciences" + vbCrLf + formatPretty(pubVocExtAvail(7), 4) + " History" + vbCrLf + formatPretty(pubVocExtAvail(8), 4) + " Informatics" + vbCrLf + formatPretty(pubVocExtAvail(9), 4) + " Jurisprudence" + vbCrLf + formatPretty(pubVocExtAvail(10), 4) + " Art/Culture" + vbCrLf + formatPretty(pubVocExtAvail(11), 4) + " Linguistics" + vbCrLf + formatPretty(pubVocExtAvail(12), 4) + " Mathematics" + vbCrLf + formatPretty(pubVocExtAvail(13), 4) + " Physics" + vbCrLf + formatPretty(pubVocExtAvail(14), 4) + " Religion" + vbCrLf + formatPretty(pubVocExtAvail(15), 4) + " Social Sciences" + vbCrLf + formatPretty(pubVocExtAvail(16), 4) + " Technology" + vbCrLf + formatPretty(pubVocExtAvail(17), 4) + " Music" + vbCrLf + formatPretty(pubVocExtAvail(18), 4) + " Philosophy" + vbCrLf + formatPretty(pubVocExtAvail(19), 4) + " Psychology" + vbCrLf + formatPretty(pubVocExtAvail(20), 4) + " Sports" + vbCrLf + " " + vbCrLf + formatPretty(pubVocExtAvail(0), 4) + " Words"
             MsgBox(vocHelpString, vbOKOnly + vbInformation, "Technical Vocabulary!")
         End If
-
-ExitCase:
 
         ' Returns True after a full read, also for an unrecognised fileType. On a load failure the
         ' Exit Function in the Catch returns False instead.
