@@ -17,7 +17,7 @@ Class wordtype
         Return String.Compare(Me.textword, other.textword)
     End Function
 
-    Public Shared Function sortWordAscending() As IComparer
+    Public Shared Function sortAscending() As IComparer
         Return New WordTypeSortingHelper()
     End Function
 

@@ -19,7 +19,7 @@ Class wordtype
     End Function
 
     'compare text-strings
-    Public Shared Function sortWordAscending() As System.Collections.IComparer
+    Public Shared Function sortAscending() As System.Collections.IComparer
 
         Return New WordTypeSortingHelper
 
